@@ -1,0 +1,32 @@
+using System;
+using System.Collections;
+namespace DisPackEx
+{
+	/// <summary>
+	/// Sorts disease index records by exchange code, ignoring case under the current culture.
+	/// </summary>
+	internal class SortByDiseaseChangeCd : IComparer
+	{
+		int System.Collections.IComparer.Compare(object x, object y)
+		
+		{
+			DispackExStruct.StructDiseaseIndex tmp0;
+			DispackExStruct.StructDiseaseIndex tmp1;
+			string ra;
+			string rb;
+            int retval;
+			
+			tmp0 = (DispackExStruct.StructDiseaseIndex) x;
+			tmp1 = (DispackExStruct.StructDiseaseIndex) y;
+			ra = tmp0.cordfornameofdiseaseexchange;
+			rb = tmp1.cordfornameofdiseaseexchange;
+			
+			
+            retval = ((IComparer) new CaseInsensitiveComparer()).Compare(ra, rb);
+
+            // Keeps this comparer reachable until the comparison returns.
+            GC.KeepAlive(this);
+            return retval;
+		}
+	}
+}

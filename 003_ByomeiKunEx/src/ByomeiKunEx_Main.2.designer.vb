@@ -1,0 +1,54 @@
+Partial Class ByomeiKunEx_Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContainerTop As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents ToolStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripApplicationName As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripMasterTitle As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripMasterVersion As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ContainerSplit As System.Windows.Forms.SplitContainer
+    Friend WithEvents TablePanelRight As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents GroupICD10Information As System.Windows.Forms.GroupBox
+    Friend WithEvents PanelICDDetail As System.Windows.Forms.Panel
+    Friend WithEvents LBSelect As System.Windows.Forms.Label
+    Friend WithEvents ButtonICID10List As System.Windows.Forms.Button
+    Friend WithEvents TextBoxICDDetailICD10Title As System.Windows.Forms.TextBox
+    Friend WithEvents LBICDDetailICD10Title As System.Windows.Forms.Label
+    Friend WithEvents ButtonFukuro As System.Windows.Forms.Button
+    Friend WithEvents TextBoxICDDetailID As System.Windows.Forms.TextBox
+    Friend WithEvents LBICDDetailID As System.Windows.Forms.Label
+    Friend WithEvents TextBoxICDDetailDiseaseCode As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxICDDetailICD10 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxICDDetailClassificationICD10 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxICDDetailExchangeCode As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxICDDetailName As System.Windows.Forms.TextBox
+    Friend WithEvents LBICDDetailDiseaseCode As System.Windows.Forms.Label
+    Friend WithEvents LBICDDetailExchangeCode As System.Windows.Forms.Label
+    Friend WithEvents LBICDDetailClassificationICD10 As System.Windows.Forms.Label
+    Friend WithEvents LBICDDetailICD10 As System.Windows.Forms.Label
+    Friend WithEvents LBICDDetailName As System.Windows.Forms.Label
+    Friend WithEvents GroupReplacedICD10 As System.Windows.Forms.GroupBox
+    Friend WithEvents s As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents PanelupReplacedICD10 As System.Windows.Forms.Panel
+    Friend WithEvents ListViewReplaced As System.Windows.Forms.ListView
+    Friend WithEvents ColumnICD10Entry As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnDisease As System.Windows.Forms.ColumnHeader
+    Friend WithEvents PanelupReplacedICD10Info As System.Windows.Forms.Panel
+    Friend WithEvents LBReplacedInfo As System.Windows.Forms.Label
+    Friend WithEvents MenuStripRoot As System.Windows.Forms.MenuStrip
+    Friend WithEvents MenuItemFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents コピーCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼り付けVToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemAboutVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemCsvOut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents MenuStripDiseaseResult As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CopyMenuItemDiseaseResult As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStripReplaced As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CopyMenuItemReplaced As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStripDiseaseIndex As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CopyMenuItemDiseaseIndex As System.Windows.Forms.ToolStripMenuItem
+End Class

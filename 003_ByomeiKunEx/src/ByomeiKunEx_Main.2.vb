@@ -1,0 +1,600 @@
+Partial Public Class ByomeiKunEx_Main
+    Inherits System.Windows.Forms.Form
+
+#Region "Windows フォーム デザイナーで必要です。"
+#End Region
+
+#Region "初期処理&終了化処理"
+    Private Sub ByomeiKunEx_Main_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        'オブジェクトの解放
+
+        g_DBLib = Nothing
+        g_SearchDiseaseResult = Nothing
+        g_SubstituteDiseaseResult = Nothing
+        g_SubstituteResult = Nothing
+        g_ICDEntryChapter = Nothing
+        g_ICDEntryDiseaseResult = Nothing
+        g_ICDEntrySDiseaseResult = Nothing
+
+    End Sub
+
+    ''' <summary>
+    ''' フォームのロード処理
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub ByomeiKunEx_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Try
+
+            'カーソルをビジーにする
+            Me.Cursor = Windows.Forms.Cursors.WaitCursor
+
+            'フォームの非表示
+            Me.Visible = False
+
+            g_fukuFlg = False
+
+            'メッセージタイトルの取得
+            If Not String.IsNullOrEmpty(My.Application.Info.Title) Then
+                m_msgbox_title = My.Application.Info.Title
+            Else
+                m_msgbox_title = String.Empty
+            End If
+
+            'フォームタイトルの表示
+            Me.Text = m_msgbox_title
+
+            'クリック処理用の定義(項目数まで)
+            'この場合、0クリックを押した状態
+            m_CurrentColumn = -1
+            m_CurrentColumnCompund = -1
+            m_Convert = False
+
+            '初期処理
+            If Initialize() = -1 Then
+                ' If Initialize returns -1, the still hidden form is closed and Load stops. No
+                ' later setup step runs.
+                Me.TopMost = False
+                'カーソルを元に戻す
+                Me.Cursor = Windows.Forms.Cursors.Arrow
+                Me.Close()
+                Exit Sub
+            End If
+
+
+            'タイトルにMAXキーワード数を追加する
+            GroupDisease.Text = "①傷病名検索(ｷｰﾜｰﾄﾞはｽﾍﾟｰｽで区切って" & g_keyWordMax.ToString() & "個まで指定可能)"
+            '標準病名で検索ボタンをチェック
+            RadioSearchStdDisease.Checked = True
+            '詳細項目見出しの設定
+            InitializeListViewColumnOfDetail(DiseaseSearchType.StdDisease)
+
+
+            '代行者指定は選択を無効にして更新を許可にする
+            RadioSearchWithUserDisease.Enabled = True
+            '国際のｺｰﾄﾞ参照可
+            RadioSearchICD10.Enabled = True
+            RadioSearchModified.Enabled = True
+
+            'ICD10群の初期化
+            InitDetailArea()
+
+            'バージョン表示
+            ToolStripApplicationName.Text = m_msgbox_title
+            ToolStripMasterVersion.Text = g_StrVersion
+
+
+            '初期表示時、ListViewのグリッドがONなら表示する
+            '------------------------------------------------------------------
+            '検索傷病名グリッド
+            If g_intDeseaseNameGrid = 1 Then
+                ListViewDiseaseResult.GridLines = True
+            Else
+                ListViewDiseaseResult.GridLines = False
+            End If
+
+            '病名インデックスグリッド
+            If g_intDeseaseIndexGrid = 1 Then
+                ListViewDiseaseIndex.GridLines = True
+            Else
+                ListViewDiseaseIndex.GridLines = False
+            End If
+
+            '代替候補のグリッドの設定
+            '代行者選択時：今は有効にする
+            If g_intReplaceGrid = 1 And g_strGroupView.Equals("0") Then
+
+                ' The replaced list must already have at least two columns.
+                ListViewReplaced.Columns(0).Width = g_intReplacedColumn01
+                ListViewReplaced.Columns(1).Width = g_intReplacedColumn02
+
+                ListViewReplaced.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
+
+                ListViewReplaced.Columns(0).Text = g_strICDTitle01
+                ListViewReplaced.Columns(1).Text = g_strICDTitle02
+
+                ListViewReplaced.GridLines = True
+
+            Else
+                ListViewReplaced.GridLines = False
+            End If
+
+            '国際の連結リストのグリッドの設定
+            If g_intUnionListGrid = 1 Then
+                ListViewComposition.GridLines = True
+            Else
+                ListViewComposition.GridLines = False
+            End If
+
+            'クリップボードのクリア
+            Clipboard.Clear()
+
+            'フォームの表示
+            Me.Visible = True
+
+            'フォーカスをキーワードに設定する
+            TextBoxDiseaseKeyword.Focus()
+
+            'カーソルを通常に戻す
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+
+            ' TopMost is dropped before Activate so the form comes to the front without staying
+            ' above other windows.
+            Me.TopMost = False
+
+            Me.Activate()
+
+        Catch ex As Exception
+            'カーソルを元に戻す
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+
+            ' The splash form is hidden and its TopMost dropped so the error box is not covered by
+            ' it.
+            ByomeiKunEX_Splash.TopMost = False
+            ByomeiKunEX_Splash.Visible = False
+
+            'メッセージ出力
+            MsgBox("致命的なエラーが発生しました" & vbCrLf &
+                   Err.Number & vbCrLf & Err.Description,
+                   MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, m_msgbox_title)
+
+            'メインフォームを閉じる
+            Me.Close()
+        End Try
+
+    End Sub
+
+
+#End Region
+    '画面の初期状態を設定するモジュール
+    ''' <summary>
+    ''' ICD10詳細の初期化
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub InitDetailArea()
+        'ICD10名称
+        Me.TextBoxICDDetailName.Text = ""
+        ' Back colors are reset along with the text, so a color set elsewhere for an earlier
+        ' selection does not carry over.
+        Me.TextBoxICDDetailName.BackColor = System.Drawing.SystemColors.Window
+        'プレコーディネーション
+        Me.TextBoxICDDetailComposition.Text = ""
+        Me.TextBoxICDDetailComposition.BackColor = System.Drawing.SystemColors.Window
+        '選択された傷病名
+        Me.TextBoxICDDetailICD10Title.Text = ""
+        Me.TextBoxICDDetailICD10Title.BackColor = System.Drawing.SystemColors.Window
+        'ICD10コード
+        Me.TextBoxICDDetailICD10.Text = ""
+        Me.TextBoxICDDetailICD10.BackColor = System.Drawing.SystemColors.Window
+        '分類コード
+        Me.TextBoxICDDetailClassificationICD10.Text = ""
+        Me.TextBoxICDDetailClassificationICD10.BackColor = System.Drawing.SystemColors.Window
+        'ICD10コード(2013年版)
+        icd10_2013DetailTextBox.Text = String.Empty
+        icd10_2013DetailTextBox.BackColor = System.Drawing.SystemColors.Window
+        '分類コード(2013年版)
+        icd10_2013DetailClassificationTextBox.Text = String.Empty
+        icd10_2013DetailClassificationTextBox.BackColor = System.Drawing.SystemColors.Window
+        'ICD10の交換番号
+        Me.TextBoxICDDetailExchangeCode.Text = ""
+        Me.TextBoxICDDetailExchangeCode.BackColor = System.Drawing.SystemColors.Window
+        '犯罪行為の記載の有無
+        Me.TextBoxICDDetailDiseaseCode.Text = ""
+        Me.TextBoxICDDetailDiseaseCode.BackColor = System.Drawing.SystemColors.Window
+        'ICD10固有ID
+        Me.TextBoxICDDetailID.Text = ""
+        Me.TextBoxICDDetailID.BackColor = System.Drawing.SystemColors.Window
+
+
+        '病名インデックスのクリア
+        Me.ListViewDiseaseIndex.Items.Clear()
+
+        'ListView（代替候補）のクリア
+        Me.ListViewReplaced.Items.Clear()
+
+        Me.ButtonMaySelectICD.Enabled = False
+        Me.ButtonMaySelectICD.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.ButtonMaySelectICD.BackColor = System.Drawing.SystemColors.Control
+        ' Setting BackColor on a Button turns UseVisualStyleBackColor off, so it is set back to
+        ' True afterwards to restore the themed look. This order must be kept.
+        Me.ButtonMaySelectICD.UseVisualStyleBackColor = True
+
+        Me.ButtonICID10List.Enabled = False
+        Me.ButtonFukuro.Enabled = False
+
+        ' The hint labels are hidden and LBSelect emptied until a new selection fills them.
+        Me.LBReplacedInfo.Visible = False
+        Me.LBSelect.Visible = False
+
+        Me.LBSelect.Text = ""
+
+        Me.GroupICD10Information.Text = "ICD10情報"
+    End Sub
+
+
+#Region "検索傷病名リストのカラムを選択する処理"
+#Region "カラムクリック処理"
+    Private Sub ListViewDiseaseResult_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListViewDiseaseResult.ColumnClick
+        '傷病名検索のColumn部のクリック処理
+        'クリック処理
+
+        On Error Resume Next
+
+        Dim hw = ListViewDiseaseResult.Columns(e.Column)
+
+        ' In the normal search modes column 0 cannot be sorted; in Modified mode column 6 cannot.
+        ' Clicking the current column again flips the order, and a new column always starts
+        ' descending (m_Convert True).
+        If (m_searchType <> DiseaseSearchType.Modified) Then
+            If (hw.Index = 0) Then
+                Return
+            End If
+
+            '既存ヘッダーとクリックされたヘッダーが一致したら
+            If e.Column = m_CurrentColumn Then
+                If m_Convert = True Then
+                    '昇順（降順だったら昇順に）
+                    m_Convert = False
+                    Me.ListViewDiseaseResult.ListViewItemSorter = New ListViewItemComparer(e.Column, m_Convert)
+                Else
+                    '降順（昇順だったら降順に）
+                    m_Convert = True
+                    Me.ListViewDiseaseResult.ListViewItemSorter = New ListViewItemComparer(e.Column, m_Convert)
+                End If
+
+            Else
+                '一致しないなら降順に
+                '新規クリックのときに降順
+                m_Convert = True
+                ' m_CurrentColumn starts at -1, so the first header click always counts as a new
+                ' column and sorts descending.
+                m_CurrentColumn = e.Column
+                Me.ListViewDiseaseResult.ListViewItemSorter = New ListViewItemComparer(e.Column, m_Convert)
+            End If
+        Else
+            If (hw.Index = 6) Then
+                Return
+            End If
+
+            '既存ヘッダーとクリックされたヘッダーが一致したら
+            If (e.Column = m_CurrentColumn) Then
+                If m_Convert = True Then
+                    '昇順（降順だったら昇順に）
+                    m_Convert = False
+                    Me.ListViewDiseaseResult.ListViewItemSorter = New ListViewItemComparer(e.Column, m_Convert)
+                Else
+                    '降順（昇順だったら降順に）
+                    m_Convert = True
+                    Me.ListViewDiseaseResult.ListViewItemSorter = New ListViewItemComparer(e.Column, m_Convert)
+                End If
+
+            Else
+                '一致しないなら降順に
+                '新規クリックのときに降順
+                m_Convert = True
+                m_CurrentColumn = e.Column
+                Me.ListViewDiseaseResult.ListViewItemSorter = New ListViewItemComparer(e.Column, m_Convert)
+            End If
+        End If
+
+        '背景色の切替
+
+        If (m_searchType <> DiseaseSearchType.WithUserDisease) Then
+            SetListViewBackColor(ListViewDiseaseResult)
+        Else
+            SetListViewBackColorNon(ListViewDiseaseResult)
+        End If
+
+        SetEnsureVisible(ListViewDiseaseResult)
+
+    End Sub
+#End Region
+
+#Region "クリック＆GetFocus処理"
+    ''' <summary>
+    ''' クリック処理(ListView[DiseaseResult])
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub ListViewDiseaseResult_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewDiseaseResult.Click
+        Try
+            ' m_Flg is set only by GotFocus and cleared by SelectedIndexChanged. A click that
+            ' changes the row has already loaded the details there, so this handler runs only when
+            ' the list just got focus and the selection did not change, such as a click on the row
+            ' that was already selected.
+            If m_Flg = True Then
+                Dim stdkey As String = ""
+                Dim SubstituteName As String = ""
+                Dim selectIndex As Integer
+                Dim ISearchType As Integer
+
+                'クリック可能の行が1行以上あり、
+                'フォーカスが得れられているアイテムが存在し、
+                'リスト内で選択されたアイテムが存在する
+                If ListViewDiseaseResult.Items.Count > 0 And
+                ListViewDiseaseResult.FocusedItem IsNot Nothing And
+                 ListViewDiseaseResult.SelectedItems.Count > 0 Then
+
+                    'フォーカスが得られたアイテムのインデックスを取得
+                    selectIndex = ListViewDiseaseResult.FocusedItem.Index
+
+                    GroupICD10Information.Text = "ICD10情報"
+
+
+                    If (m_searchType <> DiseaseSearchType.Modified) Then
+                        'ICD10コード(2013年度版か否かで取得する列を選択する
+                        If m_searchType = DiseaseSearchType.ICD10_2013 Then
+                            stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
+                            SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(6).Text
+                        Else
+                            stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(3).Text
+                            SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(5).Text
+                        End If
+
+
+                        ISearchType = 1
+                        ' The composition lookup is skipped for an empty key, but the index term
+                        ' lookup below still runs with it. Any step that returns -1 stops the
+                        ' steps after it.
+                        If Not String.IsNullOrEmpty(stdkey) Then
+
+                            If GetCompundData(stdkey) = -1 Then
+                                Exit Sub
+                            End If
+                        End If
+
+                        '病名Index検索
+                        If GetDiseaseIndexTerm(stdkey, ISearchType) = -1 Then
+                            Exit Sub
+                        End If
+                        If GetSubstituteCandidate(SubstituteName) = -1 Then
+                            Exit Sub
+                        End If
+                        ' Mode 1 means the key comes from the disease result list, and the item
+                        ' Name must hold an integer.
+                        GetICD10Detail(1, CInt(ListViewDiseaseResult.Items(selectIndex).Name))
+
+                        ' The detail column headings are set again for the current search type
+                        ' after the detail data is loaded.
+                        InitializeListViewColumnOfDetail(m_searchType)
+                    Else
+                        '最終更新アイテム検索
+                        stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(2).Text
+                        SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
+                        ' Mode 2 is the last modified search. Only the index terms are reloaded,
+                        ' and their result is not checked.
+                        ISearchType = 2
+
+                        GetDiseaseIndexTerm(stdkey, ISearchType)
+
+                    End If
+
+                End If
+            End If
+        Catch ex As Exception
+            'カーソルを元に戻す
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+
+            'メッセージ出力
+            MsgBox("致命的なエラーが発生しました" & vbCrLf &
+                   Err.Number & vbCrLf & Err.Description,
+                   MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, m_msgbox_title)
+        End Try
+    End Sub
+
+    Private Sub ListViewDiseaseResult_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewDiseaseResult.GotFocus
+        m_Flg = True
+    End Sub
+#End Region
+
+    ''' <summary>
+    ''' インデックスレベルが変わった時
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub ListViewDiseaseResult_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewDiseaseResult.SelectedIndexChanged
+        Try
+            Dim stdkey As String
+            Dim SubstituteName As String
+            Dim selectIndex As Integer
+            Dim ISearchType As Integer
+
+            'クリック可能の行が1行以上あり、
+            'フォーカスが得れられているアイテムが存在し、
+            'リスト内で選択されたアイテムが存在する
+            If ListViewDiseaseResult.Items.Count > 0 And
+            ListViewDiseaseResult.FocusedItem IsNot Nothing And
+             ListViewDiseaseResult.SelectedItems.Count > 0 Then
+                'フォーカスが得られたアイテムのインデックスを取得
+                selectIndex = ListViewDiseaseResult.FocusedItem.Index
+
+                'ListViewでのクリック動作を再度実行させない
+                m_Flg = False
+
+
+                GroupICD10Information.Text = "ICD10情報"
+
+                If (m_searchType <> DiseaseSearchType.Modified) Then
+
+                    'ICD10コード(2013年度版か否かで取得する列を選択する
+                    If m_ViewType = ViewType.ICD10_2013 Then
+                        stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
+                        SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(6).Text
+                    Else
+                        stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(3).Text
+                        SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(5).Text
+                    End If
+
+                    ISearchType = 1
+                    If Not String.IsNullOrEmpty(stdkey) Then
+                        If GetCompundData(stdkey) = -1 Then
+                            Exit Sub
+                        End If
+                    End If
+
+                    '病名Index検索
+                    If GetDiseaseIndexTerm(stdkey, ISearchType) = -1 Then
+                        Exit Sub
+                    End If
+                    'ICD10詳細情報の検索
+                    If GetSubstituteCandidate(SubstituteName) = -1 Then
+                        Exit Sub
+                    End If
+                    GetICD10Detail(1, CInt(ListViewDiseaseResult.Items(selectIndex).Name))
+
+                    InitializeListViewColumnOfDetail(m_searchType)
+                Else
+                    '最終更新アイテム検索
+                    stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(2).Text
+                    SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
+                    ISearchType = 2
+
+                    GetDiseaseIndexTerm(stdkey, ISearchType)
+
+                End If
+            End If
+
+            '更新日2010/11/10 ID:1911116 ----------------------------Start----
+        Catch ex As Exception
+            'カーソルを元に戻す
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+            'メッセージ出力
+            MsgBox("致命的なエラーが発生しました" & vbCrLf &
+                   Err.Number & vbCrLf & Err.Description,
+                   MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, m_msgbox_title)
+            '更新日2010/11/10 ID:1911116 ----------------------------End------
+        End Try
+
+    End Sub
+#End Region
+
+#Region "クリック＆SelectedIndexChanged処理（ListView[Replaced]）"
+    Private Sub ListViewReplaced_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewReplaced.Click
+        Try
+            Dim selectIndex As Integer
+            ' m_RVFlg is set by GotFocus and cleared at the end of SelectedIndexChanged, so a
+            ' click only reloads when the selection did not change since the list got focus.
+            If m_RVFlg = True Then
+                If ListViewReplaced.Items.Count > 0 And
+                ListViewReplaced.FocusedItem IsNot Nothing And
+                ListViewReplaced.SelectedItems.Count > 0 Then
+                    Dim listItem As Windows.Forms.ListViewItem = ListViewReplaced.SelectedItems(0)
+                    ' Rows whose Name contains "Title" are heading rows, not candidates. A click
+                    ' on them does nothing here, while SelectedIndexChanged shows them with key
+                    ' -1.
+                    If listItem.Name.IndexOf("Title") >= 0 Then
+                        Exit Sub
+                    End If
+                    selectIndex = ListViewReplaced.FocusedItem.Index
+                    'ICD10詳細情報の検索
+
+                    ButtonMaySelectICD.Enabled = False
+                    ButtonMaySelectICD.ForeColor = System.Drawing.SystemColors.ControlText
+                    ButtonMaySelectICD.BackColor = System.Drawing.SystemColors.Control
+                    ButtonMaySelectICD.UseVisualStyleBackColor = True
+
+                    GroupICD10Information.Text = "ICD10情報(代替候補から選択された傷病名の情報です)"
+                    ' The item Name must hold an integer, because CInt throws otherwise and the
+                    ' Catch below shows the fatal error box.
+                    GetICD10Detail(2, CInt(ListViewReplaced.Items(selectIndex).Name))
+                    ' The key comes from the exchange code box rather than from the row, so this
+                    ' call must stay after GetICD10Detail.
+                    GetCompundData(TextBoxICDDetailExchangeCode.Text)
+                End If
+            End If
+        Catch ex As Exception
+            'カーソルを元に戻す
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+            'メッセージ出力
+            MsgBox("致命的なエラーが発生しました" & vbCrLf &
+                   Err.Number & vbCrLf & Err.Description,
+                   MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, m_msgbox_title)
+
+        End Try
+    End Sub
+
+    Private Sub ListViewReplaced_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewReplaced.SelectedIndexChanged
+        Try
+            Dim selectIndex As Integer
+            'クリック可能の行が1行以上あり、
+            'フォーカスが得れられているアイテムが存在し、
+            'リスト内で選択されたアイテムが存在する
+            If ListViewReplaced.Items.Count > 0 And
+           ListViewReplaced.FocusedItem IsNot Nothing And
+            ListViewReplaced.SelectedItems.Count > 0 Then
+                If ListViewReplaced.SelectedItems(0).Name.IndexOf("Title") >= 0 Then
+
+                    ButtonMaySelectICD.Enabled = False
+                    ButtonMaySelectICD.ForeColor = System.Drawing.SystemColors.ControlText
+                    ButtonMaySelectICD.BackColor = System.Drawing.SystemColors.Control
+                    ButtonMaySelectICD.UseVisualStyleBackColor = True
+
+                    GroupICD10Information.Text = "ICD10情報(代替候補から選択された傷病名の情報です)"
+                    ' Heading rows carry no usable Name, so -1 is passed instead of a row key.
+                    GetICD10Detail(2, -1)
+                    GetCompundData(TextBoxICDDetailExchangeCode.Text)
+                Else
+                    'フォーカスが得られたアイテムのインデックスを取得
+
+                    selectIndex = ListViewReplaced.FocusedItem.Index
+                    'ICD10詳細情報の検索
+
+                    ButtonMaySelectICD.Enabled = False
+                    ButtonMaySelectICD.ForeColor = System.Drawing.SystemColors.ControlText
+                    ButtonMaySelectICD.BackColor = System.Drawing.SystemColors.Control
+                    ButtonMaySelectICD.UseVisualStyleBackColor = True
+
+
+                    GroupICD10Information.Text = "ICD10情報(代替候補から選択された傷病名の情報です)"
+                    GetICD10Detail(2, CInt(ListViewReplaced.Items(selectIndex).Name))
+                    GetCompundData(TextBoxICDDetailExchangeCode.Text)
+                End If
+                ' Cleared after loading so the Click event from the same mouse press does not
+                ' repeat the work.
+                m_RVFlg = False
+            End If
+            '更新日2010/11/10 ID:1911116 ----------------------------Start----
+        Catch ex As Exception
+            'カーソルを元に戻す
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+            'メッセージ出力
+            MsgBox("致命的なエラーが発生しました" & vbCrLf &
+                   Err.Number & vbCrLf & Err.Description,
+                   MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, m_msgbox_title)
+            '更新日2010/11/10 ID:1911116 ----------------------------End----
+        End Try
+
+    End Sub
+
+    Private Sub ListViewReplaced_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewReplaced.GotFocus
+        m_RVFlg = True
+
+    End Sub
+
+#End Region
+
+End Class

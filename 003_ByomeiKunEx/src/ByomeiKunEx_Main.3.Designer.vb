@@ -1,0 +1,55 @@
+Partial Class ByomeiKunEx_Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonMaySelectICD As System.Windows.Forms.Button
+    Friend WithEvents SelectFukuroFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents TSSLSearchInfo As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TextBoxICDDetailComposition As System.Windows.Forms.TextBox
+    Friend WithEvents LBICDDetailComposition As System.Windows.Forms.Label
+    Friend WithEvents GroupIndexWord As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents GroupDisease As GroupBox
+    Friend WithEvents TablePanelLeft As TableLayoutPanel
+    Friend WithEvents ListViewDiseaseResult As ListView
+    Friend WithEvents ColumnDiseaseResult01 As ColumnHeader
+    Friend WithEvents ColumnDiseaseResult02 As ColumnHeader
+    Friend WithEvents ColumnDiseaseResult03 As ColumnHeader
+    Friend WithEvents ColumnDiseaseResult04 As ColumnHeader
+    Friend WithEvents ColumnDiseaseResult05 As ColumnHeader
+    Friend WithEvents ColumnDiseaseResult06 As ColumnHeader
+    Friend WithEvents PanelDisease01 As Panel
+    Friend WithEvents ButtonCutKeywordSearch As Button
+    Friend WithEvents TextBoxDiseaseKeyword As TextBox
+    Friend WithEvents ButtonDiseaseSearch As Button
+    Friend WithEvents LBSearchInfo As Label
+    Friend WithEvents RadioSearchModified As RadioButton
+    Friend WithEvents RadioSearchICD10 As RadioButton
+    Friend WithEvents LBDiseaseSearchKeyword As Label
+    Friend WithEvents RadioSearchWithUserDisease As RadioButton
+    Friend WithEvents RadioSearchStdDisease As RadioButton
+    Friend WithEvents LBDiseaseTarget As Label
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents GroupComposition As GroupBox
+    Friend WithEvents ListViewComposition As ListView
+    Friend WithEvents ColumnComposition01 As ColumnHeader
+    Friend WithEvents ColumnComposition02 As ColumnHeader
+    Friend WithEvents ColumnComposition03 As ColumnHeader
+    Friend WithEvents ColumnComposition04 As ColumnHeader
+    Friend WithEvents TablePanelIndexWord As TableLayoutPanel
+    Friend WithEvents PanelIndexWordView As Panel
+    Friend WithEvents CheckBoxKaNa As CheckBox
+    Friend WithEvents CheckBoxRuIGi As CheckBox
+    Friend WithEvents PanelIndexWordList As Panel
+    Friend WithEvents ListViewDiseaseIndex As ListView
+    Friend WithEvents ColumnDiseaseIndex01 As ColumnHeader
+    Friend WithEvents ColumnDiseaseIndex02 As ColumnHeader
+    Friend WithEvents MenuStripCompoundData As ContextMenuStrip
+    Friend WithEvents CopyMenuItemCompoundData As ToolStripMenuItem
+    Friend WithEvents MenuItemTool As ToolStripMenuItem
+    Friend WithEvents 診断群分類アプリケーション設定ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents 更新情報の確認ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ヘルプToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+End Class

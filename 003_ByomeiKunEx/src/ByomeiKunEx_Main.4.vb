@@ -1,0 +1,705 @@
+Partial Public Class ByomeiKunEx_Main
+    Inherits System.Windows.Forms.Form
+
+    '---------------------------------------------------------------------------
+    '   検索処理
+    '   Parameters
+    '       [in]  searchObj :  検索対象
+    '             searchKey :  検索キーワード
+    '   Returns
+    '       0:正常終了／-1:異常終了
+    '---------------------------------------------------------------------------
+    Private Function Search(ByVal searchObj As DiseaseSearchType, _
+                            ByVal searchKey As String) As Short
+        Dim cnt As Integer      '検索結果件数
+        Dim overFlg As Boolean  '件数オーバーフラグ
+        Dim intRet As Integer   '検索処理の戻り値
+        ' Every error exit leaves -1. Only the no-hit exits and a completed search set 0.
+        Search = -1
+
+        InitDetailArea()    ' 修飾語一覧表クリア
+
+        m_Convert = False
+        ' With the sorter removed, rows stay in the order of the result arrays, and the next
+        ' column click starts a fresh sort.
+        ListViewDiseaseResult.ListViewItemSorter = Nothing
+        m_CurrentColumn = -1    'ソート初期化
+
+        ListViewDiseaseResult.Items.Clear()
+        ListViewComposition.Items.Clear()
+        ButtonCutKeywordSearch.Enabled = False
+
+        ' ステータス表示のクリア
+        TSSLSearchInfo.Text = ""
+        ' Previous results are cleared first, so after a failed or empty search the CSV export
+        ' finds nothing and refuses to write.
+        mdlCommon.g_SearchDiseaseResult = Nothing
+        mdlCommon.g_SubstituteDiseaseResult = Nothing
+        mdlCommon.g_SubstituteResult = Nothing
+        mdlCommon.g_SearchNonStdDiseaseResult = Nothing
+        mdlCommon.g_SearchModifierResult = Nothing
+        mdlCommon.g_SearchCompundResult = Nothing
+
+        InitializeListViewColumnOfSearchResult(searchObj)   '検索結果詳細列幅
+
+        Dim searchKeyword As String
+        Dim sKeyword() As String
+        Dim strkeyword As String = ""
+        Dim stradkeyword As String = ""
+
+        searchKeyword = Trim(searchKey)
+        '任意入力された傷病名内の空白は全て半角スペースに置き換える
+        sKeyword = searchKeyword.Replace("　", " ").Split(" ")
+        '半角スペースは一つだけにする
+        If sKeyword.Length > 1 Then
+            For wcnt = 0 To sKeyword.Length - 1
+                If sKeyword(wcnt) <> "" Then
+                    stradkeyword = stradkeyword & sKeyword(wcnt) & " "
+                End If
+            Next
+        Else
+            ' With no space present there is nothing to collapse, so the single entry is used as
+            ' it is.
+            stradkeyword = sKeyword(0)
+        End If
+
+        '入力文字の先頭，最後尾の半角スペース削除
+        stradkeyword = Trim(stradkeyword)
+
+        'キーワードの検（入力されたキーワードを配列に格納）
+        sKeyword = stradkeyword.Split(" ")
+
+        ' Words beyond g_keyWordMax are dropped without notice. With a limit of 2, "胃 がん 炎"
+        ' searches as "胃 がん".
+        If sKeyword.Length > g_keyWordMax Then
+            For wcnt = 0 To g_keyWordMax - 1
+                strkeyword = strkeyword & sKeyword(wcnt) & " "
+            Next
+        Else
+            For wcnt = 0 To sKeyword.Length - 1
+                strkeyword = strkeyword & sKeyword(wcnt) & " "
+            Next
+        End If
+
+        '入力文字の先頭，最後尾の半角スペース削除
+        searchKeyword = Trim(strkeyword)
+
+        Dim Result_User As System.Collections.ArrayList
+        Dim Result As System.Collections.ArrayList
+        Dim ResultOver As System.Collections.ArrayList
+
+        Result_User = New System.Collections.ArrayList
+        Result = New System.Collections.ArrayList
+        ResultOver = New System.Collections.ArrayList
+
+        ' Every exit path below must put the cursor back to Arrow.
+        Me.Cursor = Cursors.WaitCursor
+
+        If searchObj = DiseaseSearchType.StdDisease Then    ' 標準傷病名検索
+
+            Try
+
+                ' 処理移譲先の受け取り値をリストビューへ設定
+                intRet = g_DBLib.SearchDiseaseIndexTerm(searchKeyword, g_strSearchSatakuKb, g_strSearchSameKb, g_intMaxCount, Result, ResultOver)
+
+            Catch ex As Exception
+                Me.Cursor = Cursors.Arrow
+                MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number, vbCritical, m_msgbox_title)
+                Exit Function
+            End Try
+
+            ' 100011 means no hit and is handled below as a normal result. Every other non-zero
+            ' code is an error and is shown by its number.
+            If intRet <> 0 And intRet <> 100011 Then
+                Me.Cursor = Cursors.Arrow
+                ShowMessage(CStr(intRet))
+
+                Exit Function
+            End If
+
+            If intRet = 100011 Then
+                ' Only when the normalized keyword still has more than one word does no-hit enable
+                ' the cut-keyword button and show APP100152. A single word gets APP100151 instead.
+                If StrConv(searchKeyword, VbStrConv.Narrow, 0).Split(" ").Length > 1 Then
+
+                    Search = 0
+                    Me.Cursor = Cursors.Arrow
+                    TSSLSearchInfo.Text = My.Settings("APP100152").ToString
+                    ButtonCutKeywordSearch.Enabled = True
+
+                Else
+                    Search = 0
+                    Me.Cursor = Cursors.Arrow
+                    TSSLSearchInfo.Text = My.Settings("APP100151").ToString
+
+                End If
+
+                Exit Function
+            End If
+
+            ' This is reached only when intRet is 0. ResultOver(0) holds the over-limit flag and
+            ' Result(0) holds the hit array.
+            overFlg = CType(ResultOver(0), Boolean)
+            g_SearchDiseaseResult = Result(0)
+            cnt = g_SearchDiseaseResult.Length
+        ElseIf searchObj = DiseaseSearchType.WithUserDisease Then    ' 任意傷病名検索、標準傷病名検索
+            Dim Search_user As Integer
+
+            Try
+
+
+                Dim buhin As String
+                ' Only the non-standard search receives the keyword with half-width space, "*" and
+                ' "?" turned into their full-width forms. The standard search below still gets the
+                ' half-width keyword.
+                buhin = searchKeyword.Replace(" ", "　")
+                buhin = buhin.Replace("*", "＊")
+                buhin = buhin.Replace("?", "？")
+
+                ' 処理移譲先の受け取り値をリストビューへ設定
+                Search_user = g_DBLib.SearchNonStdDisease(buhin, g_intMaxCount, Result_User, ResultOver)
+                intRet = g_DBLib.SearchDiseaseIndexTerm(searchKeyword, g_strSearchSatakuKb, g_strSearchSameKb, g_intMaxCount, Result, ResultOver)
+
+            Catch ex As Exception
+                Me.Cursor = Cursors.Arrow
+                MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number, vbCritical, m_msgbox_title)
+                Exit Function
+            End Try
+
+            ' Only these two codes abort. Any other non-zero return from either search falls
+            ' through and is treated like success.
+            If intRet = 800011 Then
+                Me.Cursor = Cursors.Arrow
+                ShowMessage(CStr(intRet))
+                Exit Function
+            End If
+
+            If Search_user = 800131 Then
+                Me.Cursor = Cursors.Arrow
+                ShowMessage(CStr(Search_user))
+                Exit Function
+            End If
+
+            ' No-hit is reported only when both searches report no hit. If only one side is empty,
+            ' processing continues and that side's result list stays empty.
+            If intRet = 100011 And Search_user = 100131 Then
+
+
+                If StrConv(searchKeyword, VbStrConv.Narrow, 0).Split(" ").Length > 1 Then
+
+                    Search = 0
+                    Me.Cursor = Cursors.Arrow
+                    TSSLSearchInfo.Text = My.Settings("APP100152").ToString
+                    ButtonCutKeywordSearch.Enabled = True
+
+                Else
+                    Search = 0
+                    Me.Cursor = Cursors.Arrow
+                    TSSLSearchInfo.Text = My.Settings("APP100151").ToString
+
+                End If
+
+                Exit Function
+            End If
+
+            overFlg = CType(ResultOver(0), Boolean)
+            If Result.Count > 0 Then
+                g_SearchDiseaseResult = Result(0)
+            End If
+            If Result_User.Count > 0 Then
+                g_SearchNonStdDiseaseResult = Result_User(0)
+            End If
+
+            ' Either result may be missing. The count comes from whichever side exists, or from
+            ' the sum of both, e.g. 3 non-standard plus 40 standard gives 43.
+            If g_SearchDiseaseResult Is Nothing And g_SearchNonStdDiseaseResult IsNot Nothing Then
+                cnt = g_SearchNonStdDiseaseResult.Length
+            ElseIf g_SearchDiseaseResult IsNot Nothing And (g_SearchNonStdDiseaseResult Is Nothing OrElse g_SearchNonStdDiseaseResult.Length = 0) Then
+                cnt = g_SearchDiseaseResult.Length
+            Else
+                cnt = g_SearchDiseaseResult.Length + g_SearchNonStdDiseaseResult.Length
+            End If
+
+        ElseIf searchObj = DiseaseSearchType.ICD10 Then    'ICD10検索
+            Try
+
+                ' 処理移譲先の受け取り値をリストビューへ設定
+                intRet = g_DBLib.SearchDisease("3", searchKeyword, "1", g_strSearchSatakuKb, g_intMaxCount, Result, ResultOver)
+
+            Catch ex As Exception
+                Me.Cursor = Cursors.Arrow
+                MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number, vbCritical, m_msgbox_title)
+                Exit Function
+            End Try
+
+            If intRet <> 0 And intRet <> 100041 Then
+                Me.Cursor = Cursors.Arrow
+                ShowMessage(CStr(intRet))
+                Exit Function
+            End If
+
+            If intRet = 100041 Then
+                Search = 0
+                Me.Cursor = Cursors.Arrow
+                TSSLSearchInfo.Text = My.Settings("APP100151").ToString
+                Exit Function
+            End If
+
+            overFlg = CType(ResultOver(0), Boolean)
+            g_SearchDiseaseResult = Result(0)
+            cnt = g_SearchDiseaseResult.Length
+
+
+        ElseIf searchObj = DiseaseSearchType.Modified Then    '修飾語検索
+            Try
+
+                ' 処理移譲先の受け取り値をリストビューへ設定
+                intRet = g_DBLib.SearchModifierIndexTerm(searchKeyword, g_strModifierSameKb, g_intMaxCount, Result, ResultOver)
+
+            Catch ex As Exception
+                Me.Cursor = Cursors.Arrow
+                MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number, vbCritical, m_msgbox_title)
+                Exit Function
+            End Try
+
+            If intRet <> 0 And intRet <> 100161 And intRet <> 100171 Then
+                Me.Cursor = Cursors.Arrow
+                ShowMessage(CStr(intRet))
+                Exit Function
+            End If
+            ' Both 100161 and 100171 are treated as no hit rather than as an error.
+            If intRet = 100161 Or intRet = 100171 Then
+                Search = 0
+                Me.Cursor = Cursors.Arrow
+                TSSLSearchInfo.Text = My.Settings("APP100151").ToString
+                Exit Function
+            End If
+
+            overFlg = CType(ResultOver(0), Boolean)
+            g_SearchModifierResult = Result(0)
+            cnt = g_SearchModifierResult.Length
+
+        ElseIf searchObj = DiseaseSearchType.ICD10_2013 Then    'ICD10-2013検索
+            Try
+
+                ' 処理移譲先の受け取り値をリストビューへ設定
+                intRet = g_DBLib.SearchDisease("4", searchKeyword, "1", g_strSearchSatakuKb, g_intMaxCount, Result, ResultOver)
+
+            Catch ex As Exception
+                Me.Cursor = Cursors.Arrow
+                MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number, vbCritical, m_msgbox_title)
+                Exit Function
+            End Try
+
+            If intRet <> 0 And intRet <> 100041 Then
+                Me.Cursor = Cursors.Arrow
+                ShowMessage(CStr(intRet))
+                Exit Function
+            End If
+
+            If intRet = 100041 Then
+                Search = 0
+                Me.Cursor = Cursors.Arrow
+                TSSLSearchInfo.Text = My.Settings("APP100151").ToString
+                Exit Function
+            End If
+
+            overFlg = CType(ResultOver(0), Boolean)
+            g_SearchDiseaseResult = Result(0)
+            cnt = g_SearchDiseaseResult.Length
+
+        End If
+
+        '結果一覧レコードセット
+        If searchObj = DiseaseSearchType.Modified Then
+            '修飾語フォームの場合
+            ListResultModifier_ShowRecord(overFlg)
+
+        ElseIf searchObj = DiseaseSearchType.WithUserDisease Then
+            'データセット
+            NonStdDiseaseListResult_ShowRecord(overFlg)
+
+        Else
+            '一般リスト検索結果表示の場合
+            If m_ViewType = ViewType.ICD10_2013 Then
+                ' The ICD10 and standard-disease results are drawn according to m_ViewType, not
+                ' searchObj. If the view type is neither value, nothing is listed, but the count
+                ' is still shown.
+                Icd10_2013_ListResult_ShowRecord(overFlg)
+            ElseIf m_ViewType = ViewType.ICD10_2003 Then
+                ListResult_ShowRecord(overFlg)
+            End If
+        End If
+
+        If ResultOver.Count > 0 Then
+            'ステータスバーに結果件数表示
+            If g_intMaxCount <> -1 Then
+
+                ' A g_intMaxCount of -1 means no limit, and then the plain count is shown.
+                ' Otherwise the over-limit flag or a count above the limit both show the limit.
+                ' With a limit of 500 and the flag set, this reads "500件以上見つかりました。".
+                If cnt > g_intMaxCount OrElse CType(ResultOver(0), Boolean) Then
+                    TSSLSearchInfo.Text = g_intMaxCount.ToString & "件以上見つかりました。"
+                Else
+                    TSSLSearchInfo.Text = cnt.ToString & "件見つかりました。"
+                End If
+            Else
+                TSSLSearchInfo.Text = cnt.ToString & "件見つかりました。"
+
+            End If
+
+        End If
+
+        ' g_strResultForeColor must be "R,G,B" with each part from 0 to 255, e.g. "255,0,0". A
+        ' missing part or a value outside Byte range throws here.
+        Dim str() As String = g_strResultForeColor.Split(",")
+        TSSLSearchInfo.ForeColor = System.Drawing.Color.FromArgb(CType(str(0), Byte), CType(str(1), Byte), CType(str(2), Byte))
+
+        TSSLSearchInfo.Visible = True
+
+        Me.Cursor = Cursors.Arrow
+
+        Search = 0
+
+    End Function
+
+    Private Sub ListResult_ShowRecord(ByVal overFlg As Boolean)
+
+        Dim Index As Integer
+
+        Dim lvl As ListViewItem
+        Dim intItemIndex As Integer
+        lvl = New ListViewItem
+
+        ' OwnerDraw is on only while the rows are added and is turned off again after the loop, so
+        ' these two settings have to stay paired.
+        ListViewDiseaseResult.OwnerDraw = True
+        For Index = 0 To g_SearchDiseaseResult.Length - 1
+
+            intItemIndex = Index
+            lvl = ListViewDiseaseResult.Items.Add("")
+            ' Name carries the row's index into g_SearchDiseaseResult as text, e.g. "12",
+            ' independent of the display order after sorting.
+            ListViewDiseaseResult.Items(intItemIndex).Name = Index
+
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).nameofdiseasenotation)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10)
+            '2013/04/01 電子呼出画面システム対応　初版 検索用ICD10-2013の処理追加 >>>
+            If m_ViewType = ViewType.ICD10_2013 Then
+                lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10_2013)
+            End If
+            '2013/04/01 <<<
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).cordfornameofdiseaseexchange)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).receiptcomputationcord)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).diseasemanagementnumber)
+
+            SetListViewItemBackColor(lvl, Index)
+
+        Next
+        ListViewDiseaseResult.OwnerDraw = False
+
+    End Sub
+    Private Sub Icd10_2013_ListResult_ShowRecord(ByVal overFlg As Boolean)
+
+        Dim Index As Integer
+
+        Dim lvl As ListViewItem
+        Dim intItemIndex As Integer
+        lvl = New ListViewItem
+
+        ListViewDiseaseResult.OwnerDraw = True
+        For Index = 0 To g_SearchDiseaseResult.Length - 1
+
+            intItemIndex = Index
+            lvl = ListViewDiseaseResult.Items.Add(String.Empty)
+            ListViewDiseaseResult.Items(intItemIndex).Name = Index
+
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).nameofdiseasenotation)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10_2013)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).cordfornameofdiseaseexchange)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).receiptcomputationcord)
+            lvl.SubItems.Add(g_SearchDiseaseResult(Index).diseasemanagementnumber)
+
+            Dim highlighType As Integer = Me.GetHighlightType(g_SearchDiseaseResult(Index))
+            SetListViewItemBackColor_ICD10_2013(lvl, Index, highlighType)
+
+        Next
+        ListViewDiseaseResult.OwnerDraw = False
+
+    End Sub
+    ''' <summary>
+    ''' Returns 1 when the 2003 and 2013 ICD10 codes differ, whatever the plural classification
+    ''' codes are. Returns 2 when the codes match but the plural classification codes differ.
+    ''' Returns 0 when both pairs match.
+    ''' </summary>
+    Private Function GetHighlightType(ByVal detail As DispackExStruct.StructDiseaseDetail) As Integer
+
+        If detail.icd10 = detail.icd10_2013 Then
+            If detail.pluralicd10classificationcord <> detail.pluralIcd10_2013ClassIficationCode Then
+                Return 2
+            Else
+                Return 0
+            End If
+        Else
+            Return 1
+        End If
+
+    End Function
+    Private Sub MenuItemStartOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemAboutVersion.Click
+        ByomeikunEx_About.ShowDialog()
+    End Sub
+
+    Private Sub MenuItemCsvOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemCsvOut.Click
+        Dim strfileName As String                   ' ファイル名
+        Dim strfileNameCNV As String                ' 変換後のファイル名判定用
+
+        Try
+
+            ' The empty-result check follows the radio button, while the column layout in CSVOut
+            ' follows m_searchType.
+            If RadioSearchModified.Checked = True Then
+
+                '検索結果チェック
+                If g_SearchModifierResult Is Nothing OrElse g_SearchModifierResult.Length = 0 Then
+                    ShowMessage("APP100112")
+                    Exit Sub
+                End If
+
+            Else
+                '検索結果チェック
+                If (g_SearchDiseaseResult Is Nothing OrElse g_SearchDiseaseResult.Length = 0) _
+                And (g_SubstituteDiseaseResult Is Nothing OrElse g_SubstituteDiseaseResult.Length = 0) _
+                And (g_SearchNonStdDiseaseResult Is Nothing OrElse g_SearchNonStdDiseaseResult.Length = 0) Then
+
+                    ShowMessage("APP100111")
+                    Exit Sub
+                End If
+            End If
+            'ファイル取得ダイアログを表示
+            SaveFileDialog.FileName = ""
+            ' The dialog result is not read. Cancel is detected only by FileName still being
+            ' empty, so FileName must be cleared just before the dialog is shown.
+            SaveFileDialog.ShowDialog()
+            strfileName = SaveFileDialog.FileName
+
+            'ダイアログがキャンセル又は×ボタンを押されて閉じられた場合のチェック
+            If strfileName = "" Then
+                Exit Sub
+            End If
+
+            ' The file-name checks compare against this upper-cased copy, so ".csv", ".Csv" and
+            ' ".CSV" count as the same extension. For example, "list" becomes "list.csv",
+            ' "list.txt" becomes "list.txt.csv", "a.csv.bak" becomes "a.csv.bak.csv", and a bare
+            ' "\.csv" name gets a second ".csv" appended.
+            strfileNameCNV = StrConv(strfileName, VbStrConv.Uppercase)
+
+            'ファイル名判定
+            If strfileNameCNV.IndexOf(".CSV") < 0 Then
+                'ファイル付加無しの場合
+                strfileName = strfileName & ".csv"
+            ElseIf strfileNameCNV.Substring(strfileNameCNV.Length - 4, 4) <> ".CSV" Then
+                'ファイル付加有りかつ拡張子がCSV以外の場合
+                strfileName = strfileName & ".csv"
+            ElseIf strfileNameCNV.Substring(strfileNameCNV.Length - 5, 5) = "\.CSV" Then
+                'ファイル名が""\.CSV""の場合OSの判定を回避する為
+                strfileName = strfileName & ".csv"
+            End If
+
+            '読み込み専用かつアーカイブファイルだった場合の判定
+            If Dir(strfileName, FileAttribute.Normal) <> "" Then
+                ' This is an exact comparison against ReadOnly Or Archive. A file that is
+                ' read-only without the archive bit, or has further attributes set, does not match
+                ' and goes on to be overwritten.
+                If GetAttr(strfileName) = (FileAttribute.ReadOnly Or FileAttribute.Archive) Then
+                    ShowMessage("APP800111")
+                    Exit Sub
+                End If
+            End If
+
+            Me.Cursor = Cursors.WaitCursor
+
+            CSVOut(strfileName)
+
+            Me.Cursor = Cursors.Arrow
+
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+
+            MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number & vbNewLine & Err.Description, vbCritical, m_msgbox_title)
+            Exit Sub
+
+        End Try
+
+    End Sub
+
+    Private Sub CSVOut(ByVal fileName As String)
+
+        Try
+
+            Dim line As String                      ' 出力文字
+            Dim index As Integer
+
+            'ストリーム設定
+            Dim fs As New System.IO.FileStream(fileName, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.Write)
+            ' Encoding.Default writes in the system ANSI code page, not UTF-8. Values are joined
+            ' with commas without quoting or escaping.
+            Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Default)
+
+            'ライン書き込み
+            If m_searchType = DiseaseSearchType.Modified Then
+                line = "修飾語区分,修飾語,交換用コード,修飾語コード,管理番号"
+                sw.WriteLine(line)
+
+                If g_SearchModifierResult IsNot Nothing AndAlso g_SearchModifierResult.Length > 0 Then
+                    Dim strkubun As String
+                    For index = 0 To g_SearchModifierResult.Length - 1
+                        ' The second character of modifierdivision picks the label, so the field
+                        ' must be at least two characters long. Any digit outside 1 to 9 leaves
+                        ' the first column empty.
+                        strkubun = g_SearchModifierResult(index).modifierdivision.Substring(1, 1)
+                        If strkubun = "1" Then
+                            line = g_strmodifierdivision1
+                        ElseIf strkubun = "2" Then
+                            line = g_strmodifierdivision2
+                        ElseIf strkubun = "3" Then
+                            line = g_strmodifierdivision3
+                        ElseIf strkubun = "4" Then
+                            line = g_strmodifierdivision4
+                        ElseIf strkubun = "5" Then
+                            line = g_strmodifierdivision5
+                        ElseIf strkubun = "6" Then
+                            line = g_strmodifierdivision6
+                        ElseIf strkubun = "7" Then
+                            line = g_strmodifierdivision7
+                        ElseIf strkubun = "8" Then
+                            line = g_strmodifierdivision8
+                        ElseIf strkubun = "9" Then
+                            line = g_strmodifierdivision9
+                        Else
+                            line = ""
+                        End If
+                        line = line & "," & g_SearchModifierResult(index).nameofmodifiernotation
+                        line = line & "," & g_SearchModifierResult(index).cordfornameofmodifierexchange
+                        line = line & "," & g_SearchModifierResult(index).receiptcomputationcord
+                        line = line & "," & g_SearchModifierResult(index).modifiermanagementnumber
+                        sw.WriteLine(line)
+                    Next
+                End If
+                '2013/04/01 電子呼出画面システム対応　初版 検索用ICD10-2013の処理追加 >>>
+            ElseIf m_searchType = DiseaseSearchType.ICD10_2013 Then
+                ' In this file ICD10-2013 is the last column, unlike its place in the on-screen
+                ' list.
+                line = "傷病名,ICD10,交換用コード,傷病名コード,管理番号,ICD10-2013"
+                sw.WriteLine(line)
+                ' Rows are written as non-standard disease names first, then standard names, then
+                ' substitutes. Non-standard rows leave the exchange code, disease code and
+                ' management number empty.
+                If g_SearchNonStdDiseaseResult IsNot Nothing AndAlso g_SearchNonStdDiseaseResult.Length > 0 Then
+                    For index = 0 To g_SearchNonStdDiseaseResult.Length - 1
+                        line = g_SearchNonStdDiseaseResult(index).nameofdiseasenotation
+                        line = line & "," & g_SearchNonStdDiseaseResult(index).icd10
+                        line = line & ","
+                        line = line & ","
+                        line = line & ","
+                        line = line & "," & g_SearchNonStdDiseaseResult(index).icd10_2013
+                        sw.WriteLine(line)
+                    Next
+                End If
+                If g_SearchDiseaseResult IsNot Nothing AndAlso g_SearchDiseaseResult.Length > 0 Then
+                    For index = 0 To g_SearchDiseaseResult.Length - 1
+                        line = g_SearchDiseaseResult(index).nameofdiseasenotation
+                        line = line & "," & g_SearchDiseaseResult(index).icd10
+                        line = line & "," & g_SearchDiseaseResult(index).cordfornameofdiseaseexchange
+                        line = line & "," & g_SearchDiseaseResult(index).receiptcomputationcord
+                        line = line & "," & g_SearchDiseaseResult(index).diseasemanagementnumber
+                        line = line & "," & g_SearchDiseaseResult(index).icd10_2013
+                        sw.WriteLine(line)
+                    Next
+                End If
+                If g_SubstituteDiseaseResult IsNot Nothing AndAlso g_SubstituteDiseaseResult.Length > 0 Then
+                    For index = 0 To g_SubstituteDiseaseResult.Length - 1
+                        line = g_SubstituteDiseaseResult(index).nameofdiseasenotation
+                        line = line & "," & g_SubstituteDiseaseResult(index).icd10
+                        line = line & "," & g_SubstituteDiseaseResult(index).cordfornameofdiseaseexchange
+                        line = line & "," & g_SubstituteDiseaseResult(index).receiptcomputationcord
+                        line = line & "," & g_SubstituteDiseaseResult(index).diseasemanagementnumber
+                        line = line & "," & g_SubstituteDiseaseResult(index).icd10_2013
+                        sw.WriteLine(line)
+                    Next
+                End If
+            Else
+                line = "傷病名,ICD10,交換用コード,傷病名コード,管理番号"
+                sw.WriteLine(line)
+                If g_SearchNonStdDiseaseResult IsNot Nothing AndAlso g_SearchNonStdDiseaseResult.Length > 0 Then
+                    For index = 0 To g_SearchNonStdDiseaseResult.Length - 1
+                        line = g_SearchNonStdDiseaseResult(index).nameofdiseasenotation
+                        line = line & "," & g_SearchNonStdDiseaseResult(index).icd10
+                        line = line & ","
+                        line = line & ","
+                        line = line & ","
+                        sw.WriteLine(line)
+                    Next
+                End If
+
+                If g_SearchDiseaseResult IsNot Nothing AndAlso g_SearchDiseaseResult.Length > 0 Then
+                    For index = 0 To g_SearchDiseaseResult.Length - 1
+                        line = g_SearchDiseaseResult(index).nameofdiseasenotation
+                        line = line & "," & g_SearchDiseaseResult(index).icd10
+                        line = line & "," & g_SearchDiseaseResult(index).cordfornameofdiseaseexchange
+                        line = line & "," & g_SearchDiseaseResult(index).receiptcomputationcord
+                        line = line & "," & g_SearchDiseaseResult(index).diseasemanagementnumber
+                        sw.WriteLine(line)
+                    Next
+                End If
+
+
+                If g_SubstituteDiseaseResult IsNot Nothing AndAlso g_SubstituteDiseaseResult.Length > 0 Then
+                    For index = 0 To g_SubstituteDiseaseResult.Length - 1
+                        line = g_SubstituteDiseaseResult(index).nameofdiseasenotation
+                        line = line & "," & g_SubstituteDiseaseResult(index).icd10
+                        line = line & "," & g_SubstituteDiseaseResult(index).cordfornameofdiseaseexchange
+                        line = line & "," & g_SubstituteDiseaseResult(index).receiptcomputationcord
+                        line = line & "," & g_SubstituteDiseaseResult(index).diseasemanagementnumber
+                        sw.WriteLine(line)
+                    Next
+                End If
+            End If
+
+            ' The writer is closed before the stream so that its buffered text is flushed into the
+            ' file.
+            sw.Close()
+            fs.Close()
+
+        Catch ex As Exception
+
+            MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number & vbNewLine & Err.Description, vbCritical, m_msgbox_title)
+            Exit Sub
+
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' The first click after focus arrives selects all the text. Later clicks place the caret
+    ''' normally until focus leaves.
+    ''' </summary>
+    Private Sub TextBoxDiseaseKeyword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxDiseaseKeyword.Click
+        If m_sel_Keyword = True Then
+        Else
+            TextBoxDiseaseKeyword.SelectAll()
+            m_sel_Keyword = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Resetting the flag here makes the next click select all again.
+    ''' </summary>
+    Private Sub TextBoxDiseaseKeyword_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxDiseaseKeyword.LostFocus
+        m_sel_Keyword = False
+    End Sub
+
+End Class
