@@ -9,7 +9,7 @@ using Microsoft.VisualBasic;
 /// Reads the master's binary files. Each string is length-prefixed as BinaryReader reads it, in the
 /// system default code page. Every method returns 0 for success and 1 for failure.
 /// </summary>
-internal class DisFileAccess
+internal partial class DisFileAccess
 {
     /// <summary>
     /// インデックスファイルの存在チェック
