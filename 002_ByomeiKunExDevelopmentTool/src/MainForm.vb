@@ -2,7 +2,7 @@ Imports System.IO
 Imports Microsoft.Win32
 Public Class MainForm
     Dim retDirectory As Int16
-    Public result As Int16
+    Public result As Integer
     Public iRet As Integer
     Public err As Boolean
 
@@ -93,15 +93,15 @@ Public Class MainForm
             result = 1
         ElseIf System.IO.File.Exists(path & "\" & My.Settings.コピー先異体字辞書) Then
             result = 1
-        ElseIf System.IO.Directory.Exists(path & My.Settings.コピー元ICD5桁目情報) Then
+        ElseIf System.IO.Directory.Exists(path & My.Settings.コピー先ICD5桁目情報) Then
             result = 1
-        ElseIf System.IO.Directory.Exists(path & "\" & My.Settings.展開済非標準病名) Then
+        ElseIf System.IO.File.Exists(path & "\" & My.Settings.展開済非標準病名) Then
             result = 1
-        ElseIf System.IO.Directory.Exists(path & "\" & My.Settings.展開済修飾語Index) Then
+        ElseIf System.IO.File.Exists(path & "\" & My.Settings.展開済修飾語Index) Then
             result = 1
-        ElseIf System.IO.Directory.Exists(path & "\" & My.Settings.展開済修飾語詳細) Then
+        ElseIf System.IO.File.Exists(path & "\" & My.Settings.展開済修飾語詳細) Then
             result = 1
-        ElseIf System.IO.Directory.Exists(path & "\" & My.Settings.展開済合成語ICD情報) Then
+        ElseIf System.IO.File.Exists(path & "\" & My.Settings.展開済合成語ICD情報) Then
             result = 1
         End If
 
@@ -147,8 +147,8 @@ Public Class MainForm
                         Kill(path & "\" & My.Settings.展開済合成語ICD情報)
                     End If
                     ' Recursive delete, so everything under the ICD5 folder goes too.
-                    If System.IO.Directory.Exists(path & My.Settings.コピー元ICD5桁目情報) Then
-                        System.IO.Directory.Delete(path & My.Settings.コピー元ICD5桁目情報, True)
+                    If System.IO.Directory.Exists(path & My.Settings.コピー先ICD5桁目情報) Then
+                        System.IO.Directory.Delete(path & My.Settings.コピー先ICD5桁目情報, True)
                     End If
                 Catch ex As Exception
                     MsgBox(My.Resources.ErrNotPermitt, vbCritical, My.Application.Info.Title + " Ver." + My.Application.Info.Version.ToString)

@@ -62,8 +62,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("DiseaseBasic.txt")>  _
         Public Property 展開元病名基本テーブル() As String
             Get
                 Return CType(Me("展開元病名基本テーブル"),String)
@@ -73,8 +74,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("DiseaseSub.txt")>  _
         Public Property 展開元病名補助テーブル() As String
             Get
                 Return CType(Me("展開元病名補助テーブル"),String)
@@ -84,8 +86,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("IndexTerm.txt")>  _
         Public Property 展開元索引テーブル() As String
             Get
                 Return CType(Me("展開元索引テーブル"),String)
@@ -95,8 +98,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ICDEntry.txt")>  _
         Public Property 展開元ICD見出し情報() As String
             Get
                 Return CType(Me("展開元ICD見出し情報"),String)
@@ -106,8 +110,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("SubstituteICD.txt")>  _
         Public Property 展開元代替ICD情報() As String
             Get
                 Return CType(Me("展開元代替ICD情報"),String)
@@ -117,8 +122,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Variant.dat")>  _
         Public Property コピー元異体字辞書() As String
             Get
                 Return CType(Me("コピー元異体字辞書"),String)
@@ -128,8 +134,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("DisIndex.dat")>  _
         Public Property 展開済病名Index() As String
             Get
                 Return CType(Me("展開済病名Index"),String)
@@ -139,8 +146,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("DisDetail.dat")>  _
         Public Property 展開済病名詳細() As String
             Get
                 Return CType(Me("展開済病名詳細"),String)
@@ -150,8 +158,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("KeyIndex.dat")>  _
         Public Property 展開済索引Index() As String
             Get
                 Return CType(Me("展開済索引Index"),String)
@@ -161,8 +170,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ICDEntry.dat")>  _
         Public Property 展開済ICD見出し() As String
             Get
                 Return CType(Me("展開済ICD見出し"),String)
@@ -172,8 +182,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("SubstICD.dat")>  _
         Public Property 展開済代替ICD情報() As String
             Get
                 Return CType(Me("展開済代替ICD情報"),String)
@@ -183,8 +194,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Variant.dat")>  _
         Public Property コピー先異体字辞書() As String
             Get
                 Return CType(Me("コピー先異体字辞書"),String)
@@ -194,8 +206,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("NonStd.dat")>  _
         Public Property 展開済非標準病名() As String
             Get
                 Return CType(Me("展開済非標準病名"),String)
@@ -205,8 +218,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ModifierIndex.txt")>  _
         Public Property 展開元修飾語Index() As String
             Get
                 Return CType(Me("展開元修飾語Index"),String)
@@ -216,8 +230,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ModifierDetail.txt")>  _
         Public Property 展開元修飾語詳細() As String
             Get
                 Return CType(Me("展開元修飾語詳細"),String)
@@ -227,8 +242,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ModIndex.dat")>  _
         Public Property 展開済修飾語Index() As String
             Get
                 Return CType(Me("展開済修飾語Index"),String)
@@ -238,8 +254,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ModDetail.dat")>  _
         Public Property 展開済修飾語詳細() As String
             Get
                 Return CType(Me("展開済修飾語詳細"),String)
@@ -249,8 +266,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("展開処理でエラーが発生しました")>  _
         Public Property E1() As String
             Get
                 Return CType(Me("E1"),String)
@@ -326,8 +344,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Compound.txt")>  _
         Public Property 展開元合成語ICD情報() As String
             Get
                 Return CType(Me("展開元合成語ICD情報"),String)
@@ -337,8 +356,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("\ICD5")>  _
         Public Property コピー元ICD5桁目情報() As String
             Get
                 Return CType(Me("コピー元ICD5桁目情報"),String)
@@ -348,8 +368,9 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Compound.dat")>  _
         Public Property 展開済合成語ICD情報() As String
             Get
                 Return CType(Me("展開済合成語ICD情報"),String)
@@ -357,6 +378,86 @@ Namespace My
             Set
                 Me("展開済合成語ICD情報") = value
             End Set
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ICD2013Entry.txt")>  _
+        Public ReadOnly Property 展開元ICD_2013見出し情報() As String
+            Get
+                Return CType(Me("展開元ICD_2013見出し情報"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("\ICD2013_5")>  _
+        Public ReadOnly Property コピー元ICD_2013_5桁目情報() As String
+            Get
+                Return CType(Me("コピー元ICD_2013_5桁目情報"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("\ICD5")>  _
+        Public ReadOnly Property コピー先ICD5桁目情報() As String
+            Get
+                Return CType(Me("コピー先ICD5桁目情報"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ICD2013Entry.dat")>  _
+        Public ReadOnly Property 展開済ICD_2013見出し() As String
+            Get
+                Return CType(Me("展開済ICD_2013見出し"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ICD2013_5")>  _
+        Public ReadOnly Property コピー先ICD_2013_5桁目情報() As String
+            Get
+                Return CType(Me("コピー先ICD_2013_5桁目情報"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("展開元フォルダが見つかりません")>  _
+        Public ReadOnly Property APP500001() As String
+            Get
+                Return CType(Me("APP500001"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("展開先フォルダが見つかりません")>  _
+        Public ReadOnly Property APP500002() As String
+            Get
+                Return CType(Me("APP500002"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("展開元フォルダが存在しません")>  _
+        Public ReadOnly Property E500001() As String
+            Get
+                Return CType(Me("E500001"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("展開先フォルダが存在しません")>  _
+        Public ReadOnly Property E500002() As String
+            Get
+                Return CType(Me("E500002"),String)
+            End Get
+        End Property        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("展開元ファイルが存在しません")>  _
+        Public ReadOnly Property E500003() As String
+            Get
+                Return CType(Me("E500003"),String)
+            End Get
         End Property
     End Class
 End Namespace
