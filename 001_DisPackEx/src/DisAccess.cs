@@ -536,7 +536,7 @@ namespace DisPackEx
         private int CheckInitMethod(String IniFileName)
         {
             // Checks the settings file and every master path it names. AllPath, the folder part of
-            // IniFileName, is set before CheckMasterFile because ReadIniFile receives it.
+            // IniFileName with its trailing "\", is set before CheckMasterFile because ReadIniFile receives it.
             g_LngErrorCode = 0;
 
             // Null検査
@@ -556,7 +556,7 @@ namespace DisPackEx
             }
 
             //*dat,*.iniファイルのパスを取得
-            AllPath = IniFileName.Substring(0, IniFileName.LastIndexOf("\\"));
+            AllPath = IniFileName.Substring(0, IniFileName.LastIndexOf("\\") + 1);
 
             // マスタパス検査
             if (CheckMasterFile(IniFileName) != 0)
@@ -4064,7 +4064,7 @@ namespace DisPackEx
         /// <param name="keyWord">検索文字列</param>
         /// <param name="maxRetrieveNum">最大検索件数</param>
         /// <param name="list">検索情報(配列)</param>
-        /// <returns>正常終了:0 リミット値:1 異常終了:0より大きい連番</returns>
+        /// <returns>正常終了:0 異常終了:0より大きい連番</returns>
         public int SearchNonStdDisease(String keyWord, //検索文字列
             int maxRetrieveNum, //最大検索件数
             ArrayList list, //検索情報(配列)
@@ -4095,8 +4095,8 @@ namespace DisPackEx
 
             if (intRet != 0)
             {
-                // 100131 (nothing found) passes through. Any other non-zero result, including 1,
-                // is reported as 800131.
+                // 100131 (nothing found) passes through. Any other non-zero result is reported as
+                // 800131.
                 if (intRet == 100131)
                 {
                     return g_LngErrorCode;
@@ -4114,7 +4114,7 @@ namespace DisPackEx
         /// <param name="keyWordArr">検索文字列</param>
         /// <param name="maxRetrieveNum">最大検索件数</param>
         /// <param name="list">検索情報(配列)</param>
-        /// <returns>正常終了:0 リミット値:1 異常終了:0より大きい連番</returns>
+        /// <returns>正常終了:0 異常終了:0より大きい連番</returns>
         private int SearchNonStdDiseaseTreatment(String[] keyWordArr, //検索文字列
                                                  int maxRetrieveNum, //最大検索件数
                                                  ArrayList list, //検索情報
@@ -4221,11 +4221,6 @@ namespace DisPackEx
                             numOver.Add(true);
                             return 0;
                         }
-                        //maxNum件数と指定件数が等しいとき
-                        else if (maxRetrieveNum <= maxNum)
-                        {
-                            return 1; //選択要求エラー
-                        }
                     }
                     //検索結果配列取得
                     DispackExStruct.StructDiseaseDetail[] tmpList =
@@ -4255,7 +4250,7 @@ namespace DisPackEx
         /// <param name="keyWord">検索文字列</param>
         /// <param name="maxRetrieveNum">最大検索件数</param>
         /// <param name="list">検索情報(配列)</param>
-        /// <returns>正常終了:0 リミット値:1 異常終了:0より大きい連番</returns>
+        /// <returns>正常終了:0 異常終了:0より大きい連番</returns>
         private int SearchNonStdDiseaseTreatment(String keyWord, //検索文字列
                                                  int maxRetrieveNum, //最大検索件数
                                                  ArrayList list, //検索情報(配列)
@@ -4448,11 +4443,6 @@ namespace DisPackEx
                     NumOver.Add(true);
 
                    return 0;//リミット超過
-                }
-                else if (nMaxRetrieveNum <= accum)
-                { 
-                        g_LngErrorCode = 800171; //内部エラー
-                        return 800171;
                 }
             }       
 

@@ -64,9 +64,8 @@ internal partial class DisFileAccess
                     // Lines with no '=' or with more than one are ignored.
                     if (strList.Length == 2)
                     {
-                        // The first occurrence of a key wins, and a line whose value is already
-                        // stored as is is skipped.
-                        if (!data.ContainsKey(strList[0]) && !data.ContainsValue(strList[1]))
+                        // The first occurrence of a key wins.
+                        if (!data.ContainsKey(strList[0]))
                         {
                             // An empty value stops reading and returns 1. Entries added before it
                             // stay in data. Only 非標準病名 may be empty.
@@ -798,5 +797,36 @@ internal partial class DisFileAccess
         }
     }
 
+    /// <summary>
+    /// 異表記変換情報を読む。1行に "変換前","変換後"。
+    /// </summary>
+    public static int ReadVariantCharacter(string path, ref StructVariantCharacter[] structVariantCharacter)
+    {
+        StructVariantCharacter variantCharacter;
+        ArrayList list = new ArrayList();
+        string[] strList = new string[0];
 
+        if (File.Exists(path))
+        {
+            StreamReader reader = new StreamReader(path, Encoding.Default);
+            while (reader.Peek() > -1)
+            {
+                if (MakeStrTblSpe(reader.ReadLine(), ref strList) == 0 && strList.Length == 2)
+                {
+                    StripDoubleQuotation(ref strList);
+                    variantCharacter = new StructVariantCharacter();
+                    variantCharacter.beforeconversion = strList[0]; // 変換前
+                    variantCharacter.afterconversion = strList[1]; // 変換後
+                    list.Add(variantCharacter);
+                }
+            }
+
+            reader.Close();
+
+            structVariantCharacter = (StructVariantCharacter[])list.ToArray(typeof(StructVariantCharacter));
+            return 0;
+        }
+
+        return 1;
+    }
 }
