@@ -888,7 +888,8 @@ namespace UpdateTool
 				for (i = 0; i <= CommonModule.FileArrayList.Count - 1; i++) {
 					node = (NodeInfo)CommonModule.FileArrayList[i];
 					if (!node.CopyApplicationFile()) {
-						return RestoreOriginalFiles();
+						RestoreOriginalFiles();
+						return false;
 					}
 				}
 				result = true;
