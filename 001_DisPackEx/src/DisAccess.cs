@@ -3768,9 +3768,8 @@ namespace DisPackEx
             {
                 for (intCount = 0; intCount < buddle.Length; intCount++)
                 {
-                    // GetFileSystemEntries returns full paths. Removing the source folder plus "\"
-                    // leaves the bare name to join with each folder.
-                    buddle[intCount] = buddle[intCount].Replace(m_szICD5BitDerectoryFile + "\\", "");
+                    // GetFileSystemEntries returns full paths; the bare name is joined with each folder.
+                    buddle[intCount] = Path.GetFileName(buddle[intCount]);
 
 					string szOrg = m_szICD5BitDerectoryFile + "\\" + "\\" + buddle[intCount];
 					
@@ -3793,7 +3792,7 @@ namespace DisPackEx
             {
                 for (intCount = 0; intCount < buddle2.Length; intCount++)
                 {
-                    buddle2[intCount] = buddle2[intCount].Replace(m_szICD_2013_5BitDerectoryFile + "\\", string.Empty);
+                    buddle2[intCount] = Path.GetFileName(buddle2[intCount]);
 
 					String szOrg = m_szICD_2013_5BitDerectoryFile + "\\" + "\\" + buddle2[intCount];
 
