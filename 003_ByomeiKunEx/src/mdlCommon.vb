@@ -348,3 +348,10 @@ Friend Enum DiseaseSearchType
     Modified            ' 修飾語
     ICD10_2013
 End Enum
+
+'ICD10-2013強調表示種別(GetHighlightTypeの戻り値)
+Friend Enum HighlightType
+    None = 0            '強調表示なし
+    DiffCode = 1        'ICD10コードが異なる
+    DiffPlularCode = 2  '複数分類コードが異なる
+End Enum
