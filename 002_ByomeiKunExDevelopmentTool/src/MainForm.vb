@@ -150,6 +150,12 @@ Public Class MainForm
                     If System.IO.Directory.Exists(path & My.Settings.コピー先ICD5桁目情報) Then
                         System.IO.Directory.Delete(path & My.Settings.コピー先ICD5桁目情報, True)
                     End If
+                    If System.IO.File.Exists(path & "\" & My.Settings.展開済ICD_2013見出し) Then
+                        Kill(path & "\" & My.Settings.展開済ICD_2013見出し)
+                    End If
+                    If System.IO.Directory.Exists(path & "\" & My.Settings.コピー先ICD_2013_5桁目情報) Then
+                        System.IO.Directory.Delete(path & "\" & My.Settings.コピー先ICD_2013_5桁目情報, True)
+                    End If
                 Catch ex As Exception
                     MsgBox(My.Resources.ErrNotPermitt, vbCritical, My.Application.Info.Title + " Ver." + My.Application.Info.Version.ToString)
                     Retvalue = False
