@@ -21,7 +21,7 @@ namespace UpdateTool
 
 		public DConfig()
 		{
-			this.Load += DConfig_Load;
+			this.VisibleChanged += DConfig_VisibleChanged;
 			InitializeComponent();
 		}
 
@@ -73,13 +73,17 @@ namespace UpdateTool
 		{
 			Label label = new Label();
 			label.Text = text;
-			label.SetBounds(x, y, 90, 20);
+			label.Location = new Point(x, y);
+			label.AutoSize = true;
 			this.Controls.Add(label);
 		}
 
-		//現在のINI設定を表示する
-		private void DConfig_Load(System.Object sender, System.EventArgs e)
+		//表示のたびに現在のINI設定を表示する
+		private void DConfig_VisibleChanged(System.Object sender, System.EventArgs e)
 		{
+			if (!this.Visible) {
+				return;
+			}
 			RBFromInternet.Checked = CommonModule.INISettingHash[CommonModule.GDEFAULTCHECKPLACE].Equals(CommonModule.UPDATEMODEFROMNET);
 			RBFromShared.Checked = !RBFromInternet.Checked;
 			TBURL.Text = CommonModule.INISettingHash[CommonModule.GINTRAINTERNETURL];
