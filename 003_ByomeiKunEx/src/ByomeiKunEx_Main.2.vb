@@ -1,6 +1,12 @@
 Partial Public Class ByomeiKunEx_Main
     Inherits System.Windows.Forms.Form
 
+    '索引用語の取得キー(類義語・カナ読み語の切替で取得し直す)
+    Private m_IndexKey As String
+    Private m_IndexType As Integer
+    '合成候補一覧のクリック処理用
+    Private m_CPFlg As Boolean
+
 #Region "Windows フォーム デザイナーで必要です。"
 #End Region
 
@@ -166,6 +172,90 @@ Partial Public Class ByomeiKunEx_Main
 
     End Sub
 
+
+
+    ''' <summary>
+    ''' 初期処理(設定ファイルとマスタの読み込み)
+    ''' </summary>
+    ''' <returns>0:正常終了／-1:異常終了</returns>
+    Private Function Initialize() As Short
+        Dim intRet As Integer
+        Dim version As New System.Text.StringBuilder
+
+        Initialize = -1
+
+        '表示種別の初期値はICD10-2013
+        m_ViewType = ViewType.ICD10_2013
+
+        '設定ファイルの読み込み
+        If ReadBaseINF(System.IO.Path.Combine(My.Application.Info.DirectoryPath, INIFILE)) = -1 Then
+            ByomeiKunEX_Splash.TopMost = False
+            ByomeiKunEX_Splash.Visible = False
+            ShowMessage("APP100001")
+            Exit Function
+        End If
+
+        'マスタの読み込みとバージョンの取得
+        g_DBLib = New DispackExWrap.BasicAccessWrap
+        intRet = g_DBLib.Initialize(g_strDBLibFile)
+        If intRet = 0 Then
+            intRet = g_DBLib.GetFileVersion(version)
+        End If
+        If intRet <> 0 Then
+            ByomeiKunEX_Splash.TopMost = False
+            ByomeiKunEX_Splash.Visible = False
+            ShowMessage(CStr(intRet))
+            Exit Function
+        End If
+        g_StrVersion = version.ToString
+
+        '表示切替ボタンはキーワードの右に表示する
+        ButtonViewModeChange.Visible = True
+        TextBoxDiseaseKeyword.Width = ButtonViewModeChange.Left - TextBoxDiseaseKeyword.Left - 6
+        SetViewModeButton()
+
+        'ICD10-2003の項目はICD10-2013の項目と同じ位置に表示する
+        LBICDDetailICD10.Location = icd10_2013Label.Location
+        TextBoxICDDetailICD10.Location = icd10_2013DetailTextBox.Location
+        LBICDDetailClassificationICD10.Location = detailClassificationIcd10_2013Label.Location
+        TextBoxICDDetailClassificationICD10.Location = icd10_2013DetailClassificationTextBox.Location
+
+        ButtonFukuro.Visible = True
+        ButtonCutKeywordSearch.Enabled = False
+        LBReplacedInfo.ForeColor = GetColor(g_strReplaceForeColor)
+
+        Initialize = 0
+    End Function
+
+    ''' <summary>
+    ''' 表示切替ボタンに表示中の版と色を設定する
+    ''' </summary>
+    Private Sub SetViewModeButton()
+        Dim colorParam() As String
+
+        If m_ViewType = ViewType.ICD10_2003 Then
+            ButtonViewModeChange.Text = "ICD10-2003"
+            colorParam = g_strViewChangeButton2003BackColor
+        Else
+            ButtonViewModeChange.Text = "ICD10-2013"
+            colorParam = g_strViewChangeButton2013BackColor
+        End If
+
+        If colorParam IsNot Nothing Then
+            ButtonViewModeChange.BackColor = GetColor(String.Join(",", colorParam))
+        Else
+            ButtonViewModeChange.BackColor = System.Drawing.SystemColors.Control
+            ButtonViewModeChange.UseVisualStyleBackColor = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' "R,G,B"形式の色を取得する
+    ''' </summary>
+    Private Function GetColor(ByVal colorParam As String) As System.Drawing.Color
+        Dim str() As String = colorParam.Split(","c)
+        Return System.Drawing.Color.FromArgb(CByte(str(0)), CByte(str(1)), CByte(str(2)))
+    End Function
 
 #End Region
     '画面の初期状態を設定するモジュール
@@ -346,7 +436,7 @@ Partial Public Class ByomeiKunEx_Main
 
                     If (m_searchType <> DiseaseSearchType.Modified) Then
                         'ICD10コード(2013年度版か否かで取得する列を選択する
-                        If m_searchType = DiseaseSearchType.ICD10_2013 Then
+                        If m_ViewType = ViewType.ICD10_2013 Then
                             stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
                             SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(6).Text
                         Else
@@ -595,6 +685,396 @@ Partial Public Class ByomeiKunEx_Main
 
     End Sub
 
+#End Region
+
+#Region "検索結果・ICD10詳細の列設定"
+    ''' <summary>
+    ''' 検索結果一覧の列見出しと列幅を検索種別と表示種別に合わせて設定する
+    ''' </summary>
+    Private Sub InitializeListViewColumnOfSearchResult(ByVal searchType As DiseaseSearchType)
+        Dim columns() As ColumnHeader = {ColumnDiseaseResult01, ColumnDiseaseResult02, ColumnDiseaseResult03, ColumnDiseaseResult04, _
+                                         ColumnDiseaseResult05, ColumnDiseaseResult06, ColumnDiseaseResult07}
+        Dim titles() As String
+        Dim sizes() As Integer
+
+        If searchType = DiseaseSearchType.Modified Then
+            '修飾語
+            titles = {"区分", "修飾語", "交換用ｺｰﾄﾞ", "修飾語ｺｰﾄﾞ", "管理番号", "", ""}
+            sizes = g_SearchResultColumnSizeM
+        ElseIf m_ViewType = ViewType.ICD10_2013 Then
+            '標準病名(2013)
+            titles = {"", "傷病名", "ICD10", "ICD10-2013", "交換用ｺｰﾄﾞ", "傷病名ｺｰﾄﾞ", "管理番号"}
+            sizes = g_SearchResultColumnSizeD_2013
+        Else
+            '標準病名
+            titles = {"", "傷病名", "ICD10", "交換用ｺｰﾄﾞ", "傷病名ｺｰﾄﾞ", "管理番号", ""}
+            sizes = g_SearchResultColumnSizeD
+        End If
+
+        For i As Integer = 0 To columns.Length - 1
+            columns(i).Text = titles(i)
+            columns(i).Width = sizes(i)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' ICD10情報の項目を検索種別と表示種別に合わせて設定する
+    ''' </summary>
+    Private Sub InitializeListViewColumnOfDetail(ByVal searchType As DiseaseSearchType)
+        Dim is2003 As Boolean = (m_ViewType = ViewType.ICD10_2003)
+
+        LBICDDetailICD10.Visible = is2003
+        TextBoxICDDetailICD10.Visible = is2003
+        LBICDDetailClassificationICD10.Visible = is2003
+        TextBoxICDDetailClassificationICD10.Visible = is2003
+        icd10_2013Label.Visible = Not is2003
+        icd10_2013DetailTextBox.Visible = Not is2003
+        detailClassificationIcd10_2013Label.Visible = Not is2003
+        icd10_2013DetailClassificationTextBox.Visible = Not is2003
+
+        If is2003 Then
+            ButtonMaySelectICD.Text = "ICD10-2003決定の条件選択"
+            ButtonICID10List.Text = "ICD10-2003見出し一覧表示"
+        Else
+            ButtonMaySelectICD.Text = "ICD10-2013決定の条件選択"
+            ButtonICID10List.Text = "ICD10-2013見出し一覧表示"
+        End If
+
+        '修飾語にはICD10情報・合成候補・代替候補がない
+        GroupICD10Information.Enabled = (searchType <> DiseaseSearchType.Modified)
+        GroupComposition.Enabled = (searchType <> DiseaseSearchType.Modified)
+        GroupReplacedICD10.Enabled = (searchType <> DiseaseSearchType.Modified)
+    End Sub
+#End Region
+
+#Region "合成候補・索引用語・代替候補・ICD10詳細の取得"
+    ''' <summary>
+    ''' 合成候補の取得
+    ''' </summary>
+    ''' <param name="searchKey">交換用コード</param>
+    ''' <returns>0:正常終了／-1:異常終了</returns>
+    Private Function GetCompundData(ByVal searchKey As String) As Short
+        Dim intRet As Integer
+        Dim result As New ArrayList
+        Dim lvl As ListViewItem
+
+        GetCompundData = 0
+        ListViewComposition.Items.Clear()
+        ListViewComposition.ListViewItemSorter = Nothing
+        m_CurrentColumnCompund = -1
+        g_SearchCompundResult = Nothing
+
+        '交換用コードがない(非標準病名)場合は合成候補なし
+        If String.IsNullOrEmpty(searchKey) Then
+            Exit Function
+        End If
+
+        Try
+            intRet = g_DBLib.GetCompundCandidate(searchKey, result)
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number, MsgBoxStyle.Critical, m_msgbox_title)
+            GetCompundData = -1
+            Exit Function
+        End Try
+
+        '100181:合成候補なし
+        If intRet = 100181 Then
+            Exit Function
+        End If
+        If intRet <> 0 Then
+            ShowMessage(CStr(intRet))
+            GetCompundData = -1
+            Exit Function
+        End If
+
+        g_SearchCompundResult = result(0)
+        For i As Integer = 0 To g_SearchCompundResult.Length - 1
+            lvl = ListViewComposition.Items.Add(g_SearchCompundResult(i).nameofcompoundnotation)
+            lvl.Name = CStr(i)
+            lvl.SubItems.Add(g_SearchCompundResult(i).compoundicd10)
+            lvl.SubItems.Add(g_SearchCompundResult(i).cordfornameofcompoundexchange)
+            lvl.SubItems.Add(g_SearchCompundResult(i).compoundmanagementnumber)
+            SetListViewItemBackColor(lvl, i)
+        Next
+    End Function
+
+    ''' <summary>
+    ''' 索引用語の取得
+    ''' </summary>
+    ''' <param name="searchKey">交換用コード</param>
+    ''' <param name="searchType">1:傷病名 2:修飾語</param>
+    ''' <returns>0:正常終了／-1:異常終了</returns>
+    Private Function GetDiseaseIndexTerm(ByVal searchKey As String, ByVal searchType As Integer) As Short
+        Dim intRet As Integer
+        Dim result As New ArrayList
+        Dim indexTerm() As DispackExStruct.StructIndexTerm
+        Dim strSameKb As String
+        Dim strKanaKb As String
+        Dim lvl As ListViewItem
+
+        GetDiseaseIndexTerm = 0
+        ListViewDiseaseIndex.Items.Clear()
+
+        '類義語・カナ読み語の切替で取得し直すため保持する
+        m_IndexKey = searchKey
+        m_IndexType = searchType
+
+        If searchType <> 1 And searchType <> 2 Then
+            ShowMessage("APP100021")
+            GetDiseaseIndexTerm = -1
+            Exit Function
+        End If
+
+        '交換用コードがない(非標準病名)場合は索引用語なし
+        If String.IsNullOrEmpty(searchKey) Then
+            Exit Function
+        End If
+
+        '類義語を含む全ての索引用語・カナ読み語
+        If CheckBoxRuIGi.Checked Then
+            strSameKb = g_strSakuinSameKb
+        Else
+            strSameKb = g_strSakuinDefSameKb
+        End If
+        If CheckBoxKaNa.Checked Then
+            strKanaKb = g_strSakuinKanaKb
+        Else
+            strKanaKb = g_strSakuinDefKanaKb
+        End If
+
+        Try
+            intRet = g_DBLib.GetIndexTerms(searchKey, CStr(searchType), strSameKb, strKanaKb, result)
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number, MsgBoxStyle.Critical, m_msgbox_title)
+            GetDiseaseIndexTerm = -1
+            Exit Function
+        End Try
+
+        '100111:索引用語なし
+        If intRet = 100111 Then
+            Exit Function
+        End If
+        If intRet <> 0 Then
+            ShowMessage(CStr(intRet))
+            GetDiseaseIndexTerm = -1
+            Exit Function
+        End If
+
+        indexTerm = result(0)
+        For i As Integer = 0 To indexTerm.Length - 1
+            lvl = ListViewDiseaseIndex.Items.Add("")
+            lvl.SubItems.Add(indexTerm(i).indexterm)
+            SetListViewItemBackColor(lvl, i)
+        Next
+    End Function
+
+    ''' <summary>
+    ''' 代替候補の取得
+    ''' </summary>
+    ''' <param name="diseaseNo">管理番号</param>
+    ''' <returns>0:正常終了／-1:異常終了</returns>
+    Private Function GetSubstituteCandidate(ByVal diseaseNo As String) As Short
+        Dim intRet As Integer
+        Dim substituteData As New ArrayList
+        Dim result As New ArrayList
+        Dim lvl As ListViewItem
+
+        GetSubstituteCandidate = 0
+        ListViewReplaced.Items.Clear()
+        ListViewReplaced.Groups.Clear()
+        LBReplacedInfo.Visible = False
+        g_SubstituteResult = Nothing
+        g_SubstituteDiseaseResult = Nothing
+
+        '管理番号がない(非標準病名)場合は代替候補なし
+        If String.IsNullOrEmpty(diseaseNo) Then
+            Exit Function
+        End If
+
+        Try
+            intRet = g_DBLib.GetSubstituteCandidate(diseaseNo, g_strDataSatakuKb, substituteData, result)
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number, MsgBoxStyle.Critical, m_msgbox_title)
+            GetSubstituteCandidate = -1
+            Exit Function
+        End Try
+
+        '100051:代替候補なし
+        If intRet = 100051 Then
+            Exit Function
+        End If
+        If intRet <> 0 Then
+            ShowMessage(CStr(intRet))
+            GetSubstituteCandidate = -1
+            Exit Function
+        End If
+
+        g_SubstituteResult = substituteData(0)
+        g_SubstituteDiseaseResult = result(0)
+
+        '代替候補の説明
+        LBReplacedInfo.Text = g_SubstituteResult.Message
+        LBReplacedInfo.Visible = True
+
+        '1列目はICD見出し、2列目は傷病名
+        For i As Integer = 0 To g_SubstituteDiseaseResult.Length - 1
+            lvl = ListViewReplaced.Items.Add(g_SubstituteDiseaseResult(i).icd10 & " " & g_SubstituteDiseaseResult(i).icd10entry)
+            lvl.Name = CStr(i)
+            lvl.SubItems.Add(g_SubstituteDiseaseResult(i).nameofdiseasenotation)
+            SetListViewItemBackColor(lvl, i)
+        Next
+
+        'ICD見出しでグループ表示する
+        If ListViewReplaced.Items.Count > 0 AndAlso isRunningXPOrLater Then
+            groupTables = New Hashtable(ListViewReplaced.Columns.Count) {}
+            For column As Integer = 0 To ListViewReplaced.Columns.Count - 1
+                groupTables(column) = CreateGroupsTable(column)
+            Next
+            SetGroups(groupColumn)
+        End If
+    End Function
+
+    ''' <summary>
+    ''' 代替候補をグループに振り分ける(グループは見出しの昇順)
+    ''' </summary>
+    Private Sub SetGroups(ByVal column As Integer)
+        ListViewReplaced.Groups.Clear()
+
+        Dim groups As Hashtable = groupTables(column)
+        Dim keys(groups.Count - 1) As String
+        groups.Keys.CopyTo(keys, 0)
+        Array.Sort(keys)
+        For Each key As String In keys
+            ListViewReplaced.Groups.Add(CType(groups(key), ListViewGroup))
+        Next
+
+        For Each item As ListViewItem In ListViewReplaced.Items
+            item.Group = CType(groups(item.SubItems(column).Text), ListViewGroup)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' 列の値毎のGroupオブジェクトを作成する
+    ''' </summary>
+    Private Function CreateGroupsTable(ByVal column As Integer) As Hashtable
+        Dim groups As New Hashtable()
+
+        For Each item As ListViewItem In ListViewReplaced.Items
+            Dim subItemText As String = item.SubItems(column).Text
+            If Not groups.Contains(subItemText) Then
+                groups.Add(subItemText, New ListViewGroup(subItemText, HorizontalAlignment.Left))
+            End If
+        Next
+
+        Return groups
+    End Function
+
+    ''' <summary>
+    ''' ICD10詳細情報の表示
+    ''' </summary>
+    ''' <param name="searchType">1:検索結果 2:代替候補 3:合成候補</param>
+    ''' <param name="index">表示する結果の番号(-1:表示なし)</param>
+    ''' <returns>0:正常終了／-1:異常終了</returns>
+    Private Function GetICD10Detail(ByVal searchType As Integer, ByVal index As Integer) As Short
+        Dim detail As DispackExStruct.StructDiseaseDetail = Nothing
+        Dim strForeColor As String
+        Dim strBackColor As String
+        Dim boxes() As TextBox = {TextBoxICDDetailName, TextBoxICDDetailComposition, TextBoxICDDetailICD10Title, _
+                                  TextBoxICDDetailICD10, TextBoxICDDetailClassificationICD10, icd10_2013DetailTextBox, _
+                                  icd10_2013DetailClassificationTextBox, TextBoxICDDetailExchangeCode, _
+                                  TextBoxICDDetailDiseaseCode, TextBoxICDDetailID}
+
+        GetICD10Detail = 0
+        For Each box As TextBox In boxes
+            box.Text = ""
+        Next
+        LBSelect.Visible = False
+        LBSelect.Text = ""
+        ButtonMaySelectICD.Enabled = False
+        ButtonMaySelectICD.ForeColor = System.Drawing.SystemColors.ControlText
+        ButtonMaySelectICD.BackColor = System.Drawing.SystemColors.Control
+        ButtonMaySelectICD.UseVisualStyleBackColor = True
+
+        If searchType = 1 Then
+            '検索結果(非標準病名は標準病名の前に並ぶ)
+            strForeColor = g_strICD10ForeColor
+            strBackColor = g_strICD10BackColor
+            If index >= 0 Then
+                If m_searchType = DiseaseSearchType.WithUserDisease AndAlso g_SearchNonStdDiseaseResult IsNot Nothing Then
+                    If index < g_SearchNonStdDiseaseResult.Length Then
+                        detail = g_SearchNonStdDiseaseResult(index)
+                    Else
+                        detail = g_SearchDiseaseResult(index - g_SearchNonStdDiseaseResult.Length)
+                    End If
+                Else
+                    detail = g_SearchDiseaseResult(index)
+                End If
+            End If
+        ElseIf searchType = 2 Then
+            '代替候補
+            strForeColor = g_strICD10InfoForeColor
+            strBackColor = g_strICD10InfoBackColor
+            If index >= 0 Then
+                detail = g_SubstituteDiseaseResult(index)
+            End If
+            LBSelect.Text = "代替候補"
+            LBSelect.ForeColor = GetColor(g_strICD10LblForeColor)
+            LBSelect.BackColor = GetColor(g_strICD10LblBackColor)
+            LBSelect.Visible = True
+        ElseIf searchType = 3 Then
+            '合成候補
+            strForeColor = g_strCompundInfoForeColor
+            strBackColor = g_strCompundInfoBackColor
+            If index >= 0 Then
+                TextBoxICDDetailName.Text = g_SearchCompundResult(index).nameofcompoundnotation
+                TextBoxICDDetailComposition.Text = g_SearchCompundResult(index).nameofcompoundnotationconnection
+                TextBoxICDDetailICD10Title.Text = g_SearchCompundResult(index).icd10entry
+                TextBoxICDDetailICD10.Text = g_SearchCompundResult(index).compoundicd10
+                icd10_2013DetailTextBox.Text = g_SearchCompundResult(index).compoundicd10
+                TextBoxICDDetailExchangeCode.Text = g_SearchCompundResult(index).cordfornameofcompoundexchange
+                TextBoxICDDetailID.Text = g_SearchCompundResult(index).compoundmanagementnumber
+            End If
+        Else
+            ShowMessage("APP100031")
+            GetICD10Detail = -1
+            Exit Function
+        End If
+
+        If detail IsNot Nothing Then
+            TextBoxICDDetailName.Text = detail.nameofdiseasenotation
+            TextBoxICDDetailICD10Title.Text = detail.icd10entry
+            TextBoxICDDetailICD10.Text = detail.icd10
+            TextBoxICDDetailClassificationICD10.Text = detail.pluralicd10classificationcord
+            icd10_2013DetailTextBox.Text = detail.icd10_2013
+            icd10_2013DetailClassificationTextBox.Text = detail.pluralIcd10_2013ClassIficationCode
+            TextBoxICDDetailExchangeCode.Text = detail.cordfornameofdiseaseexchange
+            TextBoxICDDetailDiseaseCode.Text = detail.receiptcomputationcord
+            TextBoxICDDetailID.Text = detail.diseasemanagementnumber
+
+            '候補複数ICDがあれば条件選択できる
+            If detail.candidatepluralicd <> "" Then
+                ButtonMaySelectICD.Enabled = True
+                ButtonMaySelectICD.ForeColor = GetColor(g_strICD10BtnForeColor)
+                ButtonMaySelectICD.BackColor = GetColor(g_strICD10BtnBackColor)
+            End If
+        End If
+
+        For Each box As TextBox In boxes
+            box.ForeColor = GetColor(strForeColor)
+            box.BackColor = GetColor(strBackColor)
+        Next
+
+        'ICD10コードがあれば見出し一覧表示・診断群分類表示ができる
+        If m_ViewType = ViewType.ICD10_2003 Then
+            ButtonICID10List.Enabled = (Trim(TextBoxICDDetailICD10.Text) <> "")
+        Else
+            ButtonICID10List.Enabled = (Trim(icd10_2013DetailTextBox.Text) <> "")
+        End If
+        ButtonFukuro.Enabled = g_fukuFlg AndAlso Trim(TextBoxICDDetailICD10.Text) <> ""
+    End Function
 #End Region
 
 End Class

@@ -668,6 +668,56 @@ Partial Public Class ByomeiKunEx_Main
     End Function
 
     ''' <summary>
+    ''' 区分の値チェック("1"～"1,2,3"のように数字をカンマ区切りで3個まで)
+    ''' </summary>
+    ''' <returns>0:正常／-1:異常</returns>
+    Private Function checkValue(ByVal value As String) As Short
+        Dim data() As String = value.Split(","c)
+
+        checkValue = -1
+        If data.Length > 3 Then
+            Exit Function
+        End If
+        For Each item As String In data
+            If IntegerCheck(item) = -1 Then
+                Exit Function
+            End If
+        Next
+        checkValue = 0
+    End Function
+
+    ''' <summary>
+    ''' 色の値チェック("R,G,B"で各0～255)
+    ''' </summary>
+    ''' <returns>0:正常／-1:異常</returns>
+    Private Function ColorCheck(ByVal value As String) As Short
+        Dim data() As String = value.Split(","c)
+
+        ColorCheck = -1
+        If data.Length <> 3 Then
+            Exit Function
+        End If
+        For Each item As String In data
+            If IntegerCheck(item) = -1 OrElse item.Length > 3 OrElse CInt(item) > 255 Then
+                Exit Function
+            End If
+        Next
+        ColorCheck = 0
+    End Function
+
+    ''' <summary>
+    ''' 整数の値チェック(数字のみ)
+    ''' </summary>
+    ''' <returns>0:正常／-1:異常</returns>
+    Private Function IntegerCheck(ByVal value As String) As Short
+        IntegerCheck = -1
+        If Not System.Text.RegularExpressions.Regex.IsMatch(value, "^[0-9]+$") Then
+            Exit Function
+        End If
+        IntegerCheck = 0
+    End Function
+
+    ''' <summary>
     ''' Launches the case-grouping application with the ICD-10 code shown in the detail box. The
     ''' existence check is repeated on every click, so a file removed after startup is reported
     ''' instead of launched.

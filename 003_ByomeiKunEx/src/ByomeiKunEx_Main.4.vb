@@ -429,6 +429,71 @@ Partial Public Class ByomeiKunEx_Main
 
     End Sub
     ''' <summary>
+    ''' 修飾語検索結果の表示
+    ''' </summary>
+    Private Sub ListResultModifier_ShowRecord(ByVal overFlg As Boolean)
+        '修飾語区分(2桁目)毎の名称
+        Dim strKubun() As String = {"", g_strmodifierdivision1, g_strmodifierdivision2, g_strmodifierdivision3, _
+                                    g_strmodifierdivision4, g_strmodifierdivision5, g_strmodifierdivision6, _
+                                    g_strmodifierdivision7, g_strmodifierdivision8, g_strmodifierdivision9}
+        Dim lvl As ListViewItem
+
+        ListViewDiseaseResult.OwnerDraw = True
+        For Index As Integer = 0 To g_SearchModifierResult.Length - 1
+            lvl = ListViewDiseaseResult.Items.Add(strKubun(CInt(Val(g_SearchModifierResult(Index).modifierdivision.Substring(1, 1)))))
+            lvl.Name = CStr(Index)
+            lvl.SubItems.Add(g_SearchModifierResult(Index).nameofmodifiernotation)
+            lvl.SubItems.Add(g_SearchModifierResult(Index).cordfornameofmodifierexchange)
+            lvl.SubItems.Add(g_SearchModifierResult(Index).receiptcomputationcord)
+            lvl.SubItems.Add(g_SearchModifierResult(Index).modifiermanagementnumber)
+            SetListViewItemBackColor(lvl, Index)
+        Next
+        ListViewDiseaseResult.OwnerDraw = False
+
+    End Sub
+    ''' <summary>
+    ''' 非標準病名を含む検索結果の表示(非標準病名を先頭に表示し、Nameは非標準病名からの通し番号)
+    ''' </summary>
+    Private Sub NonStdDiseaseListResult_ShowRecord(ByVal overFlg As Boolean)
+        Dim lvl As ListViewItem
+        Dim intNonStd As Integer = 0
+
+        ListViewDiseaseResult.OwnerDraw = True
+        If g_SearchNonStdDiseaseResult IsNot Nothing Then
+            intNonStd = g_SearchNonStdDiseaseResult.Length
+            For Index As Integer = 0 To intNonStd - 1
+                '非標準病名の行は1列目を" "にする
+                lvl = ListViewDiseaseResult.Items.Add(" ")
+                lvl.Name = CStr(Index)
+                lvl.SubItems.Add(g_SearchNonStdDiseaseResult(Index).nameofdiseasenotation)
+                lvl.SubItems.Add(g_SearchNonStdDiseaseResult(Index).icd10)
+                If m_ViewType = ViewType.ICD10_2013 Then
+                    lvl.SubItems.Add(g_SearchNonStdDiseaseResult(Index).icd10_2013)
+                End If
+                lvl.SubItems.Add("")
+                lvl.SubItems.Add("")
+                lvl.SubItems.Add("")
+            Next
+        End If
+        If g_SearchDiseaseResult IsNot Nothing Then
+            For Index As Integer = 0 To g_SearchDiseaseResult.Length - 1
+                lvl = ListViewDiseaseResult.Items.Add("")
+                lvl.Name = CStr(intNonStd + Index)
+                lvl.SubItems.Add(g_SearchDiseaseResult(Index).nameofdiseasenotation)
+                lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10)
+                If m_ViewType = ViewType.ICD10_2013 Then
+                    lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10_2013)
+                End If
+                lvl.SubItems.Add(g_SearchDiseaseResult(Index).cordfornameofdiseaseexchange)
+                lvl.SubItems.Add(g_SearchDiseaseResult(Index).receiptcomputationcord)
+                lvl.SubItems.Add(g_SearchDiseaseResult(Index).diseasemanagementnumber)
+            Next
+        End If
+        SetListViewBackColorNon(ListViewDiseaseResult)
+        ListViewDiseaseResult.OwnerDraw = False
+
+    End Sub
+    ''' <summary>
     ''' Returns 1 when the 2003 and 2013 ICD10 codes differ, whatever the plural classification
     ''' codes are. Returns 2 when the codes match but the plural classification codes differ.
     ''' Returns 0 when both pairs match.
@@ -701,5 +766,344 @@ Partial Public Class ByomeiKunEx_Main
     Private Sub TextBoxDiseaseKeyword_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxDiseaseKeyword.LostFocus
         m_sel_Keyword = False
     End Sub
+
+
+    ''' <summary>
+    ''' キーワードを減らして検索(最後のキーワードを除いて検索し直す)
+    ''' </summary>
+    Private Sub ButtonCutKeywordSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCutKeywordSearch.Click
+        Dim sKeyword() As String
+        Dim strkeyword As String = ""
+
+        sKeyword = Trim(TextBoxDiseaseKeyword.Text.Replace("　", " ")).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        '検索に使われたキーワード(上限まで)から最後の1つを除く
+        For wcnt As Integer = 0 To Math.Min(sKeyword.Length, g_keyWordMax) - 2
+            strkeyword = strkeyword & sKeyword(wcnt) & " "
+        Next
+        TextBoxDiseaseKeyword.Text = Trim(strkeyword)
+
+        ButtonDiseaseSearch_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' ICD10-2003表示とICD10-2013表示の切替
+    ''' </summary>
+    Private Sub ButtonViewModeChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonViewModeChange.Click
+        If m_ViewType = ViewType.ICD10_2013 Then
+            m_ViewType = ViewType.ICD10_2003
+        Else
+            m_ViewType = ViewType.ICD10_2013
+        End If
+        SetViewModeButton()
+
+        '検索結果があれば切り替えた表示で検索し直す
+        If ListViewDiseaseResult.Items.Count > 0 Then
+            ButtonDiseaseSearch_Click(sender, e)
+        Else
+            InitializeListViewColumnOfSearchResult(DiseaseSearchType.StdDisease)
+            InitializeListViewColumnOfDetail(DiseaseSearchType.StdDisease)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' ICD10決定の条件選択
+    ''' </summary>
+    Private Sub ButtonMaySelectICD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMaySelectICD.Click
+        Try
+            Dim frmSelect As New SelectICD
+
+            g_kanriCode = TextBoxICDDetailID.Text
+            g_DiaFlg = False
+            frmSelect.ShowDialog()
+
+            '選択されたICD10と条件を表示する
+            If g_DiaFlg Then
+                If m_ViewType = ViewType.ICD10_2003 Then
+                    TextBoxICDDetailICD10.Text = g_strICD10
+                Else
+                    icd10_2013DetailTextBox.Text = g_strICD10
+                End If
+                LBSelect.Text = g_strEntryName
+                LBSelect.ForeColor = GetColor(g_strICD10LblJoukenForeColor)
+                LBSelect.BackColor = GetColor(g_strICD10LblJoukenBackColor)
+                LBSelect.Visible = True
+            End If
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical, m_msgbox_title)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' ICD10見出し一覧表示
+    ''' </summary>
+    Private Sub ButtonICID10List_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonICID10List.Click
+        Try
+            Dim frmEntry As EntryListICD10
+            Dim strKanriCode As String
+
+            '表示中のICD10コードと管理番号を見出し一覧に渡す
+            If m_ViewType = ViewType.ICD10_2003 Then
+                g_strICD10 = Trim(TextBoxICDDetailICD10.Text)
+            Else
+                g_strICD10 = Trim(icd10_2013DetailTextBox.Text)
+            End If
+            g_kanriCode = TextBoxICDDetailID.Text
+            g_DiaFlg = False
+            frmEntry = New EntryListICD10(m_ViewType, g_strICD10, g_kanriCode)
+            frmEntry.ShowDialog()
+
+            '選択された傷病名をそのICD10で検索して選択する
+            If g_DiaFlg Then
+                strKanriCode = g_kanriCode
+                RadioSearchICD10.Checked = True
+                TextBoxDiseaseKeyword.Text = g_strICD10
+                ButtonDiseaseSearch_Click(sender, e)
+                For Each item As ListViewItem In ListViewDiseaseResult.Items
+                    '管理番号は最後の列
+                    If item.SubItems(item.SubItems.Count - 1).Text = strKanriCode Then
+                        item.Focused = True
+                        item.Selected = True
+                        item.EnsureVisible()
+                        Exit For
+                    End If
+                Next
+            End If
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical, m_msgbox_title)
+        End Try
+    End Sub
+
+#Region "コピー＆貼り付け"
+    ''' <summary>
+    ''' 一覧で選択された行の指定列をクリップボードにコピーする
+    ''' </summary>
+    Private Sub CopySelectedItem(ByVal lv As ListView, ByVal column As Integer)
+        Dim strText As String = ""
+
+        If lv.SelectedItems.Count > 0 Then
+            strText = lv.SelectedItems(0).SubItems(column).Text
+        End If
+
+        On Error Resume Next
+        My.Computer.Clipboard.Clear()
+        My.Computer.Clipboard.SetText(strText)
+        Err.Clear()
+    End Sub
+
+    Private Sub CopyMenuItemDiseaseResult_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyMenuItemDiseaseResult.Click
+        CopySelectedItem(ListViewDiseaseResult, 1)
+    End Sub
+
+    Private Sub CopyMenuItemReplaced_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyMenuItemReplaced.Click
+        CopySelectedItem(ListViewReplaced, 1)
+    End Sub
+
+    Private Sub CopyMenuItemDiseaseIndex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyMenuItemDiseaseIndex.Click
+        CopySelectedItem(ListViewDiseaseIndex, 1)
+    End Sub
+
+    Private Sub CopyMenuItemCompoundData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyMenuItemCompoundData.Click
+        CopySelectedItem(ListViewComposition, 0)
+    End Sub
+
+    ''' <summary>
+    ''' 編集－コピー(フォーカスのある項目からコピーする)
+    ''' </summary>
+    Private Sub コピーCToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles コピーCToolStripMenuItem.Click
+        Dim ctrl As Control = Me.ActiveControl
+
+        Do While TypeOf ctrl Is ContainerControl AndAlso CType(ctrl, ContainerControl).ActiveControl IsNot Nothing
+            ctrl = CType(ctrl, ContainerControl).ActiveControl
+        Loop
+
+        If TypeOf ctrl Is TextBox Then
+            CType(ctrl, TextBox).Copy()
+        ElseIf ctrl Is ListViewComposition Then
+            CopySelectedItem(ListViewComposition, 0)
+        ElseIf TypeOf ctrl Is ListView Then
+            CopySelectedItem(CType(ctrl, ListView), 1)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 編集－貼り付け(入力できるのはキーワードのみ)
+    ''' </summary>
+    Private Sub 貼り付けVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 貼り付けVToolStripMenuItem.Click
+        TextBoxDiseaseKeyword.Focus()
+        TextBoxDiseaseKeyword.Paste()
+    End Sub
+#End Region
+
+#Region "合成候補・代替候補の一覧"
+    Private Sub ListViewComposition_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewComposition.Click
+        ' ListViewDiseaseResultと同様に、フォーカスを得た後で選択が変わらなかった場合に表示する
+        If m_CPFlg = True Then
+            ShowCompoundDetail()
+        End If
+    End Sub
+
+    Private Sub ListViewComposition_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewComposition.GotFocus
+        m_CPFlg = True
+    End Sub
+
+    Private Sub ListViewComposition_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewComposition.SelectedIndexChanged
+        ShowCompoundDetail()
+    End Sub
+
+    ''' <summary>
+    ''' 選択された合成候補をICD10情報に表示する
+    ''' </summary>
+    Private Sub ShowCompoundDetail()
+        Try
+            If ListViewComposition.Items.Count > 0 And
+            ListViewComposition.FocusedItem IsNot Nothing And
+            ListViewComposition.SelectedItems.Count > 0 Then
+                GroupICD10Information.Text = "ICD10情報(合成候補から選択された傷病名の情報です)"
+                GetICD10Detail(3, CInt(ListViewComposition.SelectedItems(0).Name))
+                m_CPFlg = False
+            End If
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            MsgBox("致命的なエラーが発生しました" & vbCrLf &
+                   Err.Number & vbCrLf & Err.Description,
+                   MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, m_msgbox_title)
+        End Try
+    End Sub
+
+    Private Sub ListViewComposition_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListViewComposition.ColumnClick
+        '同じ列のクリックで並び順を反転する
+        If e.Column = m_CurrentColumnCompund Then
+            m_ConvertCompund = Not m_ConvertCompund
+        Else
+            m_ConvertCompund = True
+            m_CurrentColumnCompund = e.Column
+        End If
+        ListViewComposition.ListViewItemSorter = New ListViewItemComparer(e.Column, m_ConvertCompund)
+
+        '背景色の切替
+        SetListViewBackColor(ListViewComposition)
+        SetEnsureVisible(ListViewComposition)
+    End Sub
+
+    Private Sub ListViewReplaced_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListViewReplaced.ColumnClick
+        '昇順と降順を切り替える
+        If ListViewReplaced.Sorting = SortOrder.Ascending Then
+            ListViewReplaced.Sorting = SortOrder.Descending
+        Else
+            ListViewReplaced.Sorting = SortOrder.Ascending
+        End If
+        ListViewReplaced.ListViewItemSorter = New ListViewItemComparer(e.Column, ListViewReplaced.Sorting = SortOrder.Ascending)
+    End Sub
+
+    ''' <summary>
+    ''' 類義語・カナ読み語の表示切替で索引用語を取得し直す
+    ''' </summary>
+    Private Sub CheckBoxRuIGi_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxRuIGi.CheckedChanged, CheckBoxKaNa.CheckedChanged
+        If ListViewDiseaseResult.SelectedItems.Count > 0 Then
+            GetDiseaseIndexTerm(m_IndexKey, m_IndexType)
+        End If
+    End Sub
+#End Region
+
+#Region "ICD10情報のテキスト選択"
+    ''' <summary>
+    ''' フォーカスを得てから最初のクリックで全選択する(TextBoxDiseaseKeyword_Clickと同様)
+    ''' </summary>
+    Private Sub SelectAllOnFirstClick(ByVal box As TextBox, ByRef selFlg As Boolean)
+        If selFlg = False Then
+            box.SelectAll()
+            selFlg = True
+        End If
+    End Sub
+
+    Private Sub TextBoxICDDetailName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailName.Click
+        SelectAllOnFirstClick(TextBoxICDDetailName, m_sel_ICDDetailName)
+    End Sub
+
+    Private Sub TextBoxICDDetailName_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailName.LostFocus
+        m_sel_ICDDetailName = False
+    End Sub
+
+    Private Sub TextBoxICDDetailComposition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailComposition.Click
+        SelectAllOnFirstClick(TextBoxICDDetailComposition, m_sel_ICDDetailComposition)
+    End Sub
+
+    Private Sub TextBoxICDDetailComposition_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailComposition.LostFocus
+        m_sel_ICDDetailComposition = False
+    End Sub
+
+    Private Sub TextBoxICDDetailICD10Title_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailICD10Title.Click
+        SelectAllOnFirstClick(TextBoxICDDetailICD10Title, m_sel_ICDDetailEntryName)
+    End Sub
+
+    Private Sub TextBoxICDDetailICD10Title_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailICD10Title.LostFocus
+        m_sel_ICDDetailEntryName = False
+    End Sub
+
+    Private Sub TextBoxICDDetailICD10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailICD10.Click
+        SelectAllOnFirstClick(TextBoxICDDetailICD10, m_sel_ICDDetailICD10)
+    End Sub
+
+    Private Sub TextBoxICDDetailICD10_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailICD10.LostFocus
+        m_sel_ICDDetailICD10 = False
+    End Sub
+
+    Private Sub TextBoxICDDetailClassificationICD10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailClassificationICD10.Click
+        SelectAllOnFirstClick(TextBoxICDDetailClassificationICD10, m_sel_ICDDetailICDSub)
+    End Sub
+
+    Private Sub TextBoxICDDetailClassificationICD10_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailClassificationICD10.LostFocus
+        m_sel_ICDDetailICDSub = False
+    End Sub
+
+    Private Sub icd10_2013DetailTextBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icd10_2013DetailTextBox.Click
+        SelectAllOnFirstClick(icd10_2013DetailTextBox, m_sel_ICDDetailICD10_2013)
+    End Sub
+
+    Private Sub icd10_2013DetailTextBox_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icd10_2013DetailTextBox.LostFocus
+        m_sel_ICDDetailICD10_2013 = False
+    End Sub
+
+    Private Sub icd10_2013DetailClassificationTextBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icd10_2013DetailClassificationTextBox.Click
+        SelectAllOnFirstClick(icd10_2013DetailClassificationTextBox, m_sel_ICDDetailICDSub_2013)
+    End Sub
+
+    Private Sub icd10_2013DetailClassificationTextBox_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icd10_2013DetailClassificationTextBox.LostFocus
+        m_sel_ICDDetailICDSub_2013 = False
+    End Sub
+
+    Private Sub TextBoxICDDetailExchangeCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailExchangeCode.Click
+        SelectAllOnFirstClick(TextBoxICDDetailExchangeCode, m_sel_ICDDetailChangeCode)
+    End Sub
+
+    Private Sub TextBoxICDDetailExchangeCode_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailExchangeCode.LostFocus
+        m_sel_ICDDetailChangeCode = False
+    End Sub
+
+    Private Sub TextBoxICDDetailDiseaseCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailDiseaseCode.Click
+        SelectAllOnFirstClick(TextBoxICDDetailDiseaseCode, m_sel_ICDDetailDiseaseCode)
+    End Sub
+
+    Private Sub TextBoxICDDetailDiseaseCode_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailDiseaseCode.LostFocus
+        m_sel_ICDDetailDiseaseCode = False
+    End Sub
+
+    Private Sub TextBoxICDDetailID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailID.Click
+        SelectAllOnFirstClick(TextBoxICDDetailID, m_sel_ICDDetailID)
+    End Sub
+
+    Private Sub TextBoxICDDetailID_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxICDDetailID.LostFocus
+        m_sel_ICDDetailID = False
+    End Sub
+
+    ''' <summary>
+    ''' フォーカスを得たらキーワードを全選択する
+    ''' </summary>
+    Private Sub TextBoxDiseaseKeyword_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxDiseaseKeyword.GotFocus
+        TextBoxDiseaseKeyword.SelectAll()
+    End Sub
+#End Region
 
 End Class

@@ -556,7 +556,7 @@ Public Class EntryListICD10
 
           Try
             Try
-              intRet = g_DBLib.SearchDisease("3", strICD, "2", g_strSearchSatakuKb, g_intMaxCount, arrResult, arrCount)
+              intRet = g_DBLib.SearchDisease(If(m_viewType = ViewType.ICD10_2013, "4", "3"), strICD, "2", g_strSearchSatakuKb, g_intMaxCount, arrResult, arrCount)
             Catch ex As Exception
               Me.Cursor = Cursors.Arrow
               MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number), MsgBoxStyle.Critical, m_msgbox_title)
