@@ -8,6 +8,7 @@ Imports Xunit
 ' 展開開始 is clicked on the program's own default MainForm. A WinForms Timer, which ticks inside
 ' the modal loop of each MsgBox, records the text of the message box and answers it.
 Public Class MainFormTests
+    Implements IDisposable
 
     Private Const Question As String = "展開先フォルダに展開済みのファイルが存在します。削除してよろしいですか？"
     Private Shared ReadOnly Master As String = FindMaster()
@@ -22,11 +23,20 @@ Public Class MainFormTests
         Return Path.Combine(dir, "stubs", "master")
     End Function
 
-    Private Shared Function NewFolder() As String
+    Private ReadOnly folders As New List(Of String)
+
+    Private Function NewFolder() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "devtool-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
+        folders.Add(dir)
         Return dir
     End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each dir As String In folders.Where(AddressOf Directory.Exists)
+            Directory.Delete(dir, True)
+        Next
+    End Sub
 
     Private Shared Sub CopyFolder(src As String, dest As String)
         Directory.CreateDirectory(dest)
