@@ -75,12 +75,17 @@ Partial Public Class ByomeiKunEx_Main
     ''' </summary>
     Private m_ViewType As ViewType
 
+    '更新ツール(プログラムと同じフォルダに置く)
+    Private Const UPDATETOOL As String = "UpdateTool.exe"
+
     ''' <summary>
     ''' Every WithEvents control field above is Nothing until InitializeComponent runs, so no code
     ''' that touches a control may come before this call.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        'F1でヘルプを開く
+        ヘルプToolStripMenuItem.ShortcutKeys = Keys.F1
     End Sub
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
@@ -101,4 +106,54 @@ Partial Public Class ByomeiKunEx_Main
             MyBase.Dispose(disposing)
         End Try
     End Sub
+
+#Region "メニュー処理"
+    Private Sub MenuItemExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemExit.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' 診断群分類アプリケーションを探して設定ファイルに書き込み、すぐに反映する
+    ''' </summary>
+    Private Sub 診断群分類アプリケーション設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 診断群分類アプリケーション設定ToolStripMenuItem.Click
+        Dim dpcLink As New disPackDPCLink
+        Dim strAppPath As String
+
+        Try
+            strAppPath = dpcLink.SetLink()
+            '選択されなかった場合は何もしない
+            If strAppPath = "" Then
+                Exit Sub
+            End If
+
+            Call WritePrivateProfileString(FILEKEY, "診断群分類アプリケーション", strAppPath, System.IO.Path.Combine(My.Application.Info.DirectoryPath, INIFILE))
+            g_ExeFile = strAppPath
+            g_fukuFlg = True
+            ButtonFukuro.Enabled = Trim(TextBoxICDDetailICD10.Text) <> ""
+        Catch ex As Exception
+            MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number & vbCrLf & Err.Description, vbOKOnly + vbExclamation, m_msgbox_title)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 更新ツールを起動する(引数：プログラムのファイル名、フォルダ、名称)
+    ''' </summary>
+    Private Sub 更新情報の確認ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 更新情報の確認ToolStripMenuItem.Click
+        Dim strParam As String
+
+        strParam = Chr(QUOTATION) & My.Application.Info.AssemblyName & ".exe" & Chr(QUOTATION) & " " & _
+                   Chr(QUOTATION) & My.Application.Info.DirectoryPath & Chr(QUOTATION) & " " & _
+                   Chr(QUOTATION) & My.Application.Info.Title & Chr(QUOTATION)
+        Call shellExecute(0, "open", System.IO.Path.Combine(My.Application.Info.DirectoryPath, UPDATETOOL), strParam, My.Application.Info.DirectoryPath, 1)
+    End Sub
+
+    Private Sub ヘルプToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ヘルプToolStripMenuItem.Click
+        'ヘルプファイルはプログラムのフォルダから開く
+        Call shellExecute(0, "open", g_helpfile, "", My.Application.Info.DirectoryPath, 1)
+    End Sub
+
+    Private Sub 標準病名マスタ作業班サイトToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 標準病名マスタ作業班サイトToolStripMenuItem.Click
+        Call shellExecute(0, "open", g_url, "", "", 1)
+    End Sub
+#End Region
 End Class

@@ -115,6 +115,8 @@ Public Class disPackDPCLink
 
             dns = System.IO.Directory.GetDirectories(dir)
             For Each dn In dns
+                ' リンクのフォルダはたどらない(循環するため)
+                If (System.IO.File.GetAttributes(dn) And System.IO.FileAttributes.ReparsePoint) <> 0 Then Continue For
                 FindFile(dn, lists, appname)
                 If pdialog.cancelsearch = True Then
                     lists.Clear()
