@@ -31,6 +31,7 @@ Partial Class ByomeikunEx_About
         '
         'LabelProductName
         '
+        Me.LabelProductName.AutoSize = True
         Me.LabelProductName.Location = New System.Drawing.Point(12, 12)
         Me.LabelProductName.Name = "LabelProductName"
         Me.LabelProductName.Size = New System.Drawing.Size(360, 20)
@@ -39,6 +40,7 @@ Partial Class ByomeikunEx_About
         '
         'LabelVersion
         '
+        Me.LabelVersion.AutoSize = True
         Me.LabelVersion.Location = New System.Drawing.Point(12, 38)
         Me.LabelVersion.Name = "LabelVersion"
         Me.LabelVersion.Size = New System.Drawing.Size(360, 20)
@@ -47,6 +49,7 @@ Partial Class ByomeikunEx_About
         '
         'LabelCopyright
         '
+        Me.LabelCopyright.AutoSize = True
         Me.LabelCopyright.Location = New System.Drawing.Point(12, 64)
         Me.LabelCopyright.Name = "LabelCopyright"
         Me.LabelCopyright.Size = New System.Drawing.Size(360, 20)
@@ -55,6 +58,7 @@ Partial Class ByomeikunEx_About
         '
         'LabelCompanyName
         '
+        Me.LabelCompanyName.AutoSize = True
         Me.LabelCompanyName.Location = New System.Drawing.Point(12, 90)
         Me.LabelCompanyName.Name = "LabelCompanyName"
         Me.LabelCompanyName.Size = New System.Drawing.Size(360, 20)
@@ -64,9 +68,9 @@ Partial Class ByomeikunEx_About
         'OKButton
         '
         Me.OKButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.OKButton.Location = New System.Drawing.Point(290, 122)
+        Me.OKButton.Location = New System.Drawing.Point(290, 119)
         Me.OKButton.Name = "OKButton"
-        Me.OKButton.Size = New System.Drawing.Size(82, 27)
+        Me.OKButton.Size = New System.Drawing.Size(82, 30)
         Me.OKButton.TabIndex = 0
         Me.OKButton.Text = "OK"
         '
