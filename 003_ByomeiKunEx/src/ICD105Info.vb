@@ -30,10 +30,9 @@ Public Class ICD105Info
                 Return
             End If
 
-            ' The fetched text is written as raw HTML into a fresh document. OpenNew(True)
-            ' replaces the browser's current history entry instead of adding one.
-            Me.ViewText.Document.OpenNew(True)
-            Me.ViewText.Document.Write(value.ToString)
+            ' The fetched text is set as the raw HTML of the page. DocumentText also works where
+            ' the WebBrowser has no document (Mono has no browser engine; the page stays blank).
+            Me.ViewText.DocumentText = value.ToString
 
             Me.Cursor = Cursors.Arrow
         Catch ex As Exception
