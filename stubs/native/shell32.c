@@ -13,6 +13,7 @@
 #include <stdlib.h>
 #include <string.h>
 #include <strings.h>
+#include <fcntl.h>
 #include <unistd.h>
 #include <sys/types.h>
 #include <sys/wait.h>
@@ -97,11 +98,14 @@ int ShellExecuteA(int hwnd, const char *lpOperation, const char *lpFile,
     argc += split_args(lpParameters, argv + argc, 63, buf);
     argv[argc] = NULL;
 
-    /* double fork: the program runs on its own and leaves no zombie behind */
+    /* double fork: the program runs on its own (no shared terminal or pipes) and leaves no
+       zombie behind */
     pid = fork();
     if (pid == 0) {
         setsid();
         if (fork() == 0) {
+            int null = open("/dev/null", O_RDWR);
+            dup2(null, 0); dup2(null, 1); dup2(null, 2);
             if (lpDirectory && *lpDirectory && chdir(lpDirectory) != 0)
                 _exit(127);
             execv(prog, argv);
