@@ -214,11 +214,13 @@ Partial Public Class ByomeiKunEx_Main
         TextBoxDiseaseKeyword.Width = ButtonViewModeChange.Left - TextBoxDiseaseKeyword.Left - 6
         SetViewModeButton()
 
-        'ICD10-2003の項目はICD10-2013の項目と同じ位置に表示する
+        'ICD10-2003の項目はICD10-2013の項目と同じ位置・同じ色で表示する
         LBICDDetailICD10.Location = icd10_2013Label.Location
         TextBoxICDDetailICD10.Location = icd10_2013DetailTextBox.Location
         LBICDDetailClassificationICD10.Location = detailClassificationIcd10_2013Label.Location
         TextBoxICDDetailClassificationICD10.Location = icd10_2013DetailClassificationTextBox.Location
+        LBICDDetailICD10.ForeColor = icd10_2013Label.ForeColor
+        LBICDDetailClassificationICD10.ForeColor = detailClassificationIcd10_2013Label.ForeColor
 
         ButtonFukuro.Visible = True
         ButtonCutKeywordSearch.Enabled = False
