@@ -173,7 +173,6 @@ Partial Public Class ByomeiKunEx_Main
     End Sub
 
 
-
     ''' <summary>
     ''' 初期処理(設定ファイルとマスタの読み込み)
     ''' </summary>

@@ -48,6 +48,7 @@ Public Class BrowserTests
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")
                 Assert.Equal({"胃腸炎", "感染性胃腸炎"}, Names(f.ListViewDiseaseResult).OrderBy(Function(s) s.Length).ToArray())
                 Assert.Equal("2件見つかりました。", f.TSSLSearchInfo.Text)
+                Assert.Equal("255,224,224", Rgb(f.ListViewDiseaseResult.Items(0).BackColor))
                 g_intMaxCount = 1
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")
                 Assert.Equal("1件以上見つかりました。", f.TSSLSearchInfo.Text)
@@ -284,7 +285,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job20_CompoundRowShowsInCompoundColours_ReplacedColumnClickSorts()
+    Public Sub Job20_CompoundRowShowsInCompoundColours_ResultClickShowsTheRowAgain_ReplacedColumnClickSorts()
         Run(Sub(f)
                 g_strCompundInfoBackColor = "200,200,255"
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")
@@ -292,6 +293,10 @@ Public Class BrowserTests
                 SelectRow(f.ListViewComposition, "急性胃腸炎", 0)
                 Assert.Equal({"急性胃腸炎", "急性+胃腸炎", "G0000001"}, {f.TextBoxICDDetailName.Text, f.TextBoxICDDetailComposition.Text, f.TextBoxICDDetailID.Text})
                 Assert.Equal("200,200,255", Rgb(f.TextBoxICDDetailName.BackColor))
+                Priv(f, "ListViewDiseaseResult_GotFocus", f.ListViewDiseaseResult, EventArgs.Empty)
+                Priv(f, "ListViewDiseaseResult_Click", f.ListViewDiseaseResult, EventArgs.Empty)
+                Assert.Equal("胃腸炎", f.TextBoxICDDetailName.Text)
+                Assert.Equal({"急性胃腸炎"}, Names(f.ListViewComposition, 0))
                 Search(f, f.RadioSearchStdDisease, "感冒")
                 SelectRow(f.ListViewDiseaseResult, "感冒")
                 Priv(f, "ListViewReplaced_ColumnClick", f.ListViewReplaced, New ColumnClickEventArgs(1))
