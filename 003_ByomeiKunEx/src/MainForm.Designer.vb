@@ -71,7 +71,7 @@ Partial Class MainForm
         Me.ButtonSelect.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonSelect.Location = New System.Drawing.Point(397, 187)
         Me.ButtonSelect.Name = "ButtonSelect"
-        Me.ButtonSelect.Size = New System.Drawing.Size(82, 27)
+        Me.ButtonSelect.Size = New System.Drawing.Size(82, 32)
         Me.ButtonSelect.TabIndex = 3
         Me.ButtonSelect.Text = "決定"
         Me.ButtonSelect.UseVisualStyleBackColor = True
@@ -81,7 +81,7 @@ Partial Class MainForm
         Me.ButtonClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.ButtonClose.Location = New System.Drawing.Point(485, 187)
         Me.ButtonClose.Name = "ButtonClose"
-        Me.ButtonClose.Size = New System.Drawing.Size(82, 27)
+        Me.ButtonClose.Size = New System.Drawing.Size(82, 32)
         Me.ButtonClose.TabIndex = 4
         Me.ButtonClose.Text = "閉じる"
         Me.ButtonClose.UseVisualStyleBackColor = True
