@@ -211,7 +211,7 @@ Public Class BrowserTests
                 Assert.True(f.RadioSearchICD10.Checked)
                 Assert.Equal("E149", f.TextBoxDiseaseKeyword.Text)
                 Assert.Equal("糖尿病", f.ListViewDiseaseResult.SelectedItems(0).SubItems(1).Text)
-                g_hyouji = "E142"
+                g_hyouji = "E14"
                 Using info As New ICD105Info
                     Dim messages As List(Of String) = Modal(Sub() info.ShowDialog(), Sub(d) d.Close())
                     Assert.Equal("", String.Join("|", messages))

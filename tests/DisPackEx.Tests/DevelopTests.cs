@@ -56,8 +56,8 @@ public class DevelopTests
         Assert.Equal(new[] { "1", "2", "3", "4" }, entries.Cast<StructICDEntryMember>().Select(e => e.division).Distinct());
         Assert.Contains(entries.Cast<StructICDEntryMember>(), e => e.from == "J09" && e.division == "4");
 
-        Assert.True(File.Exists(Path.Combine(dir, "ICD5", "E102.html")));
-        Assert.True(File.Exists(Path.Combine(dir, "ICD2013_5", "K259.html")));
+        Assert.True(File.Exists(Path.Combine(dir, "ICD5", "E10.html")));
+        Assert.True(File.Exists(Path.Combine(dir, "ICD2013_5", "K25.html")));
         Assert.True(File.Exists(Path.Combine(dir, "Variant.dat")));
     }
 

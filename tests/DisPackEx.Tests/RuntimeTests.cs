@@ -143,8 +143,8 @@ public class RuntimeTests
     public void FifthColumnPage()
     {
         var html = new StringBuilder();
-        Assert.Equal(0, Loaded.Wrap.GetICD10FifthColumnInfo("E142", html));
-        Assert.Contains("<h3>E142 詳細不明の糖尿病 5桁目分類", html.ToString());
+        Assert.Equal(0, Loaded.Wrap.GetICD10FifthColumnInfo("E14", html));
+        Assert.Contains("<h3>E14 詳細不明の糖尿病 5桁目分類", html.ToString());
         Assert.Equal(100121, Loaded.Wrap.GetICD10FifthColumnInfo("Z999", html));
     }
 
