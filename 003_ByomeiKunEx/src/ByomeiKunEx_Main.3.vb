@@ -195,7 +195,7 @@ Partial Public Class ByomeiKunEx_Main
                 End If
                 ' The stored path is made absolute here. RunAtApplication checks this absolute
                 ' path again before launching.
-                If InStr(g_ExeFile, ":\") = 0 Then
+                If InStr(g_ExeFile, ":\") = 0 AndAlso Not IO.Path.IsPathRooted(g_ExeFile) Then
                     '相対パス指定の場合、フルパスを設定する
                     g_ExeFile = My.Application.Info.DirectoryPath + "\" + g_ExeFile
                 End If

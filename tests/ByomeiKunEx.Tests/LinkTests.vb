@@ -97,9 +97,6 @@ Public Class LinkTests
 
     <Fact>
     Public Sub Job16_UpdateInfoStartsTheUpdateToolWithNameFolderAndTitle()
-        For Each name As String In {"UpdateTool.exe", "UpdateTool.ini"}
-            File.Copy(RepoFile("004_UpdateTool/src/bin/Debug/net48/" & name), Path.Combine(Dir, name), True)
-        Next
         Run(Sub(f)
                 f.更新情報の確認ToolStripMenuItem.PerformClick()
                 Assert.NotNull(TakeProcess(Path.Combine(Dir, "UpdateTool.exe"), "ByomeiKunEx.exe", Dir, m_msgbox_title))
