@@ -10,15 +10,6 @@ Public Class LinkTests
 
     Private Shared ReadOnly Dir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
 
-    ''' <summary>A file of the repository, found from the test output folder upwards.</summary>
-    Private Shared Function RepoFile(relative As String) As String
-        Dim d As String = Dir
-        While Not File.Exists(Path.Combine(d, relative))
-            d = Path.GetDirectoryName(d)
-        End While
-        Return Path.Combine(d, relative)
-    End Function
-
     ''' <summary>Waits for a process whose arguments end with args, returns them and ends it.</summary>
     Private Shared Function TakeProcess(ParamArray args() As String) As String()
         For i As Integer = 1 To 100
@@ -42,7 +33,7 @@ Public Class LinkTests
         Dim ini As String = Path.Combine(Dir, "BYOMEI-KUN.ini")
         Dim original() As Byte = File.ReadAllBytes(ini)
         Dim others() As String = File.ReadAllLines(ini).Where(Function(l) Not l.StartsWith("診断群分類アプリケーション=")).ToArray()
-        Dim fukuro As String = RepoFile("stubs/fukuro-kun/bin/Debug/net48/fukuro-kun.exe")
+        Dim fukuro As String = Path.Combine(Dir, "fukuro-kun.exe")
         Dim settings As Configuration.ApplicationSettingsBase = ByomeiKunEx.My.MySettings.Default
         Dim installed As Object = settings("デフォルトふくろうくんインストール先")
         Try
@@ -80,7 +71,7 @@ Public Class LinkTests
     <Fact>
     Public Sub Job15_ButtonFukuroStartsTheDpcAppWithTheCode()
         Run(Sub(f)
-                g_ExeFile = RepoFile("stubs/fukuro-kun/bin/Debug/net48/fukuro-kun.exe")
+                g_ExeFile = Path.Combine(Dir, "fukuro-kun.exe")
                 g_fukuFlg = False
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")
                 SelectRow(f.ListViewDiseaseResult, "胃腸炎")
