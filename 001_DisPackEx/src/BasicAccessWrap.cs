@@ -8,7 +8,7 @@ namespace DispackExWrap
 	/// <summary>
 	/// VBプログラムから呼び出すDisAccessのラッパー
 	/// </summary>
-	public class BasicAccessWrap : IDisposable
+	public class BasicAccessWrap
 	{
 		private DisAccess m_DisAccess = new DisAccess();
 
@@ -57,11 +57,6 @@ namespace DispackExWrap
 			return m_DisAccess.GetCandidatePluralICD(strDiseaseNameNo, lstStructCandidatePluralICD);
 		}
 
-		public int GetICD10EntryName(string strIcd10, ArrayList structICDEntryMember)
-		{
-			return m_DisAccess.GetICD10EntryName(strIcd10, structICDEntryMember);
-		}
-
 		public int GetICD10EntryNameChapter(ArrayList listStructICDEntry)
 		{
 			return m_DisAccess.GetICD10EntryNameChapter(listStructICDEntry);
@@ -97,11 +92,6 @@ namespace DispackExWrap
 				pszKeyIndex, pszFullICDCode, pszChangeIcdCode, pszICDEntry,
 				pszICD5BitDerectory, pszICD_2013Entry, pszICD_2013_5BitDerectory, pszVariantDictionary,
 				pszOrgFileDerectory, pszNewFileDerectory, pszVersion);
-		}
-
-		public void Dispose()
-		{
-			m_DisAccess.Dispose();
 		}
 	}
 }

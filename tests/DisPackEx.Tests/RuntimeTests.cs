@@ -129,7 +129,7 @@ public class RuntimeTests
         Assert.Equal("J00,J09,J40", string.Join(",", ((StructICDEntry[])list[0])[3].macrotaxonomy.Select(m => m.from)));
 
         list.Clear();
-        Assert.Equal(0, Loaded.Wrap.GetICD10EntryName("E142", list));
+        Assert.Equal(0, Loaded.Access.GetICD10EntryName("E142", list));
         Assert.Equal("腎合併症を伴うもの", ((StructICDEntryMember)list[0]).entryname);
         list.Clear();
         Assert.Equal(0, Loaded.Access.GetICD10EntryNameMacrotaxonomy("10", list));
