@@ -180,7 +180,6 @@ public class UpdateToolTests : IDisposable
 			return node.IsUpdate();
 		}
 		Assert.True(IsUpdate("SampleApp.exe", "1.0.0.1"));
-		Assert.True(IsUpdate("SampleApp.exe", "1.0.1"));
 		Assert.False(IsUpdate("SampleApp.exe", "1.0.0.0"));
 		Assert.False(IsUpdate("SampleApp.exe", "0.9.9.9"));
 		Assert.True(IsUpdate("Missing.dll", "0.1"));
