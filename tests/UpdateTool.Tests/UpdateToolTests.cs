@@ -169,6 +169,44 @@ public class UpdateToolTests : IDisposable
 	}
 
 	[Fact]
+	public void StartShowsNameAndReportsIncompleteSettings()
+	{
+		Ui(() => Assert.EndsWith("－ サンプル", StartShared("").Text));
+		Assert.Equal(new[] { CommonModule.MSGID2004 }, messages);
+	}
+
+	[Fact]
+	public void QuitClosesAndDeletesWorkFolder()
+	{
+		Ui(() => {
+			var f = StartShared(shared);
+			Assert.True(Directory.Exists(CommonModule.WorkDirectoryRootFullPath));
+			f.BTQuit.PerformClick();
+			Assert.True(f.IsDisposed);
+			Assert.False(Directory.Exists(CommonModule.WorkDirectoryRootFullPath));
+		});
+	}
+
+	[Fact]
+	public void ConfigOkWritesIni()
+	{
+		Ui(() => {
+			var f = StartShared(shared);
+			using (var ok = new System.Windows.Forms.Timer { Interval = 100 }) {
+				ok.Tick += (s, e) => {
+					var d = UpdateTool.My.MyProject.Forms.DConfig;
+					if (!d.Visible) return;
+					d.TBSharedFolder.Text = root;
+					d.BTOK.PerformClick();
+				};
+				ok.Start();
+				f.TSMIConfig.PerformClick();
+			}
+		});
+		Assert.Contains("SharedFolderPath=" + root, File.ReadAllLines(Path.Combine(UpdateTool.My.MyProject.Application.Info.DirectoryPath, CommonModule.INIFILE)));
+	}
+
+	[Fact]
 	public void NodeInfoUpdatesOnlyMissingOrNewerFiles()
 	{
 		CommonModule.GApplicationPath = app;
