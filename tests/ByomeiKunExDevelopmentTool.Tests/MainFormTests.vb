@@ -138,6 +138,42 @@ Public Class MainFormTests
         Next
     End Sub
 
+    ' Each start shows the folders saved last time; 記憶して終了 saves the typed ones, 終了 does not.
+    <Fact>
+    Public Sub SaveQuitKeepsFoldersForTheNextStartAndQuitDoesNot()
+        Dim failure As Exception = Nothing
+        Dim id As String = Guid.NewGuid().ToString("N")
+        Dim ui As New Thread(
+            Sub()
+                Try
+                    Dim forms As Object = GetType(MainForm).Assembly.GetType("ByomeiKunEx_DevelopmentTool.My.MyProject") _
+                        .GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+                    Dim run As Func(Of String, String()) =
+                        Function(button As String)
+                            Dim form As Form = CType(forms.GetType().GetProperty("MainForm").GetValue(forms), Form)
+                            form.Show()
+                            Assert.Contains(" Ver.", form.Text)
+                            Assert.Equal("展開元フォルダを選択してください", form.Controls("LabelSelectFolder").Text)
+                            Dim shown As String() = {form.Controls("TextSelectFolder").Text, form.Controls("TextSelectOutputFolder").Text}
+                            form.Controls("TextSelectFolder").Text = button & id & "src"
+                            form.Controls("TextSelectOutputFolder").Text = button & id & "dest"
+                            CType(form.Controls(button), Button).PerformClick()
+                            Assert.True(form.IsDisposed)
+                            Return shown
+                        End Function
+                    run("ButtonSaveQuit")
+                    Assert.Equal({"ButtonSaveQuit" & id & "src", "ButtonSaveQuit" & id & "dest"}, run("ButtonQuit"))
+                    Assert.Equal({"ButtonSaveQuit" & id & "src", "ButtonSaveQuit" & id & "dest"}, run("ButtonSaveQuit"))
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+        ui.Join()
+        If failure IsNot Nothing Then Throw New Exception("UI thread failed", failure)
+    End Sub
+
     ' The program checks the folders and files itself before the library does, so the library's
     ' codes come back only when a folder or file vanishes while the delete question is open. The
     ' 2013 entry file is checked by neither, and its absence fails the conversion itself (E1).
