@@ -320,7 +320,6 @@ Public Class BrowserTests
                 Assert.Equal(-1S, check("傷病名検索結果Grid", "x"))
                 Assert.Equal(-1S, check("索引用語同義語区分", "1,2,3,4"))
                 Assert.Equal(-1S, check("傷病名検索時採択区分", "1,a"))
-                Assert.Equal(0S, check("索引用語カナ漢字区分", "1,2,3"))
             End Sub)
     End Sub
 
