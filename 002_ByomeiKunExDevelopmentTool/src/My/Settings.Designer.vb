@@ -378,7 +378,8 @@ Namespace My
             Set
                 Me("展開済合成語ICD情報") = value
             End Set
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("ICD2013Entry.txt")>  _
@@ -386,7 +387,8 @@ Namespace My
             Get
                 Return CType(Me("展開元ICD_2013見出し情報"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("\ICD2013_5")>  _
@@ -394,7 +396,8 @@ Namespace My
             Get
                 Return CType(Me("コピー元ICD_2013_5桁目情報"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("\ICD5")>  _
@@ -402,7 +405,8 @@ Namespace My
             Get
                 Return CType(Me("コピー先ICD5桁目情報"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("ICD2013Entry.dat")>  _
@@ -410,7 +414,8 @@ Namespace My
             Get
                 Return CType(Me("展開済ICD_2013見出し"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("ICD2013_5")>  _
@@ -418,7 +423,8 @@ Namespace My
             Get
                 Return CType(Me("コピー先ICD_2013_5桁目情報"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("展開元フォルダが見つかりません")>  _
@@ -426,7 +432,8 @@ Namespace My
             Get
                 Return CType(Me("APP500001"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("展開先フォルダが見つかりません")>  _
@@ -434,7 +441,8 @@ Namespace My
             Get
                 Return CType(Me("APP500002"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("展開元フォルダが存在しません")>  _
@@ -442,7 +450,8 @@ Namespace My
             Get
                 Return CType(Me("E500001"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("展開先フォルダが存在しません")>  _
@@ -450,7 +459,8 @@ Namespace My
             Get
                 Return CType(Me("E500002"),String)
             End Get
-        End Property        
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("展開元ファイルが存在しません")>  _
