@@ -804,29 +804,25 @@ internal partial class DisFileAccess
     {
         StructVariantCharacter variantCharacter;
         ArrayList list = new ArrayList();
-        string[] strList = new string[0];
+        ArrayList records = new ArrayList();
 
-        if (File.Exists(path))
+        if (ReadSourceFile(path, records) != 0)
         {
-            StreamReader reader = new StreamReader(path, Encoding.Default);
-            while (reader.Peek() > -1)
-            {
-                if (MakeStrTblSpe(reader.ReadLine(), ref strList) == 0 && strList.Length == 2)
-                {
-                    StripDoubleQuotation(ref strList);
-                    variantCharacter = new StructVariantCharacter();
-                    variantCharacter.beforeconversion = strList[0]; // 変換前
-                    variantCharacter.afterconversion = strList[1]; // 変換後
-                    list.Add(variantCharacter);
-                }
-            }
-
-            reader.Close();
-
-            structVariantCharacter = (StructVariantCharacter[])list.ToArray(typeof(StructVariantCharacter));
-            return 0;
+            return 1;
         }
 
-        return 1;
+        foreach (string[] strList in records)
+        {
+            if (strList.Length == 2)
+            {
+                variantCharacter = new StructVariantCharacter();
+                variantCharacter.beforeconversion = strList[0]; // 変換前
+                variantCharacter.afterconversion = strList[1]; // 変換後
+                list.Add(variantCharacter);
+            }
+        }
+
+        structVariantCharacter = (StructVariantCharacter[])list.ToArray(typeof(StructVariantCharacter));
+        return 0;
     }
 }
