@@ -1063,9 +1063,11 @@ Partial Public Class ByomeiKunEx_Main
             End If
         End If
 
+        Dim foreColor As System.Drawing.Color = GetColor(strForeColor)
+        Dim backColor As System.Drawing.Color = GetColor(strBackColor)
         For Each box As TextBox In boxes
-            box.ForeColor = GetColor(strForeColor)
-            box.BackColor = GetColor(strBackColor)
+            box.ForeColor = foreColor
+            box.BackColor = backColor
         Next
 
         'ICD10コードがあれば見出し一覧表示・診断群分類表示ができる
