@@ -2334,7 +2334,7 @@ namespace DisPackEx
                 {
                     for (int n = 0; n < oValue.Length; n++)   //半 > 全角1文字づつ取得
                     {
-                        int k = strExeFrom.IndexOf(oValue.Substring(n, 1));
+                        int k = strExeFrom.IndexOf(oValue.Substring(n, 1), StringComparison.Ordinal);
 
                         if (k >= 0)
                         {
@@ -2358,7 +2358,7 @@ namespace DisPackEx
                         // Searching for the pair plus "," can only match at the end of an entry,
                         // so j is always a multiple of 3. Example: the second entry starts at 3,
                         // and 3 / 3 = 1 picks the second voiced character.
-                        int j = strDakuSetuShi.IndexOf(st.Substring(intCount, 2) + ",");
+                        int j = strDakuSetuShi.IndexOf(st.Substring(intCount, 2) + ",", StringComparison.Ordinal);
 
                         if (j >= 0)
                         {
@@ -2383,7 +2383,7 @@ namespace DisPackEx
 					
                     for (i = 0; i < oValue.Length; i++)   //全 > 半角1文字づつ取得
                     {
-                        int k = strDAkutentuki.IndexOf(oValue.Substring(i, 1));
+                        int k = strDAkutentuki.IndexOf(oValue.Substring(i, 1), StringComparison.Ordinal);
                         
 						// Example: k = 2 takes Substring(6, 2), which is the third base character
 						// and its mark without the comma.
@@ -2405,7 +2405,7 @@ namespace DisPackEx
                     
 					for (intKoukei = 0; intKoukei < st.Length; intKoukei++)
                     {
-                        int j = strExeTo.IndexOf(st.Substring(intKoukei, 1));
+                        int j = strExeTo.IndexOf(st.Substring(intKoukei, 1), StringComparison.Ordinal);
 
                         if (j >= 0)
                         {                             

@@ -160,6 +160,16 @@ public class RuntimeTests
     }
 
     [Fact]
+    public void KanaWidthConversionKeepsNAndMarks()
+    {
+        var text = new StringBuilder();
+        Assert.Equal(0, Loaded.Access.ConvertDoubleSingleWord(1, 2, "ｺｳｻﾞﾝﾋﾞｮｳ ﾊﾟﾝ", text));
+        Assert.Equal("コウザンビョウ パン", text.ToString());
+        Assert.Equal(0, Loaded.Access.ConvertDoubleSingleWord(1, 1, "コウザンビョウ パン", text));
+        Assert.Equal("ｺｳｻﾞﾝﾋﾞｮｳ ﾊﾟﾝ", text.ToString());
+    }
+
+    [Fact]
     public void ConversionsAndSynonyms()
     {
         var text = new StringBuilder();
