@@ -885,6 +885,7 @@ Partial Public Class ByomeiKunEx_Main
         GetSubstituteCandidate = 0
         ListViewReplaced.Items.Clear()
         ListViewReplaced.Groups.Clear()
+        ListViewReplaced.ListViewItemSorter = Nothing
         LBReplacedInfo.Visible = False
         g_SubstituteResult = Nothing
         g_SubstituteDiseaseResult = Nothing

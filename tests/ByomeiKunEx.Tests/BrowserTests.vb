@@ -128,7 +128,7 @@ Public Class BrowserTests
                 f.CheckBoxKaNa.Checked = True
                 Assert.Contains("風邪", Names(f.ListViewDiseaseIndex))
                 Assert.Contains("カンボウ", Names(f.ListViewDiseaseIndex))
-                Assert.Equal({"急性上気道炎"}, Names(f.ListViewReplaced))
+                Assert.Equal({"急性上気道炎", "急性上気道感染症"}, Names(f.ListViewReplaced))
                 Assert.True(f.LBReplacedInfo.Visible)
                 isRunningXPOrLater = True
                 Try
@@ -301,6 +301,11 @@ Public Class BrowserTests
                 SelectRow(f.ListViewDiseaseResult, "感冒")
                 Priv(f, "ListViewReplaced_ColumnClick", f.ListViewReplaced, New ColumnClickEventArgs(1))
                 Assert.Equal(SortOrder.Descending, f.ListViewReplaced.Sorting)
+                ' The next selection fills 代替候補 again, row by row, without the sorter of the click.
+                Search(f, f.RadioSearchStdDisease, "感冒")
+                Assert.Empty(Modal(Sub() SelectRow(f.ListViewDiseaseResult, "感冒")))
+                Assert.Equal({"急性上気道感染症", "急性上気道炎"}, Names(f.ListViewReplaced).OrderBy(Function(s) s).ToArray())
+                Assert.Equal("感冒", f.TextBoxICDDetailName.Text)
             End Sub)
     End Sub
 

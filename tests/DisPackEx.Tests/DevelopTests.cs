@@ -16,7 +16,7 @@ public class DevelopTests
         Assert.Equal("TEST 2026.12", version);
         Hashtable details = new Hashtable();
         Assert.Equal(0, DisFileAccess.ReadDiseaseDetailIndexDat(Path.Combine(dir, "DisDetail.dat"), details));
-        Assert.Equal(13, index.Length);
+        Assert.Equal(14, index.Length);
         foreach (StructDiseaseIndex i in index)
         {
             // Each index record points at the detail record of the same disease.
@@ -46,7 +46,7 @@ public class DevelopTests
 
         StructIndexTerm[] terms = null;
         DisFileAccess.ReadIndexTermDat(Path.Combine(dir, "KeyIndex.dat"), ref terms);
-        Assert.Equal(47, terms.Length);
+        Assert.Equal(49, terms.Length);
         StructCompoundData[] compounds = null;
         DisFileAccess.ReadCompoundData(Path.Combine(dir, "Compound.dat"), ref compounds);
         Assert.Equal("喘息，詳細不明", compounds[1].icd10entry);

@@ -155,7 +155,7 @@ public class RuntimeTests
         Assert.Equal(0, Loaded.Wrap.GetSubstituteCandidate("10000001", "1,2,3", data, diseases));
         Assert.Equal("J00", ((StructSubStituteicdData)data[0]).icd10);
         Assert.StartsWith("J00(急性鼻咽頭炎)", ((StructSubStituteicdData)data[0]).Message);
-        Assert.Equal("急性上気道炎", Names(diseases));
+        Assert.Equal("急性上気道炎,急性上気道感染症", Names(diseases));
         Assert.Equal(100051, Loaded.Wrap.GetSubstituteCandidate("10000005", "1,2,3", data, diseases));
     }
 
