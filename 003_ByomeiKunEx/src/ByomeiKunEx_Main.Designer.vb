@@ -928,7 +928,7 @@ Partial Class ByomeiKunEx_Main
         Me.s.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.s.Name = "s"
         Me.s.RowCount = 2
-        Me.s.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 23.0!))
+        Me.s.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 26.0!))
         Me.s.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.s.Size = New System.Drawing.Size(576, 84)
         Me.s.TabIndex = 0
