@@ -153,7 +153,7 @@ Partial Public Class ByomeiKunEx_Main
     End Sub
 
     Private Sub 標準病名マスタ作業班サイトToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 標準病名マスタ作業班サイトToolStripMenuItem.Click
-        Call shellExecute(0, "open", g_url, "", "", 1)
+        Call shellExecute(0, "open", g_url, "", My.Application.Info.DirectoryPath, 1)
     End Sub
 #End Region
 End Class

@@ -106,12 +106,16 @@ Public Class LinkTests
         Environment.SetEnvironmentVariable("PATH", bin & ":" & path0)
         Try
             Run(Sub(f)
+                    Assert.True(File.Exists(Path.Combine(Dir, g_helpfile)) AndAlso File.Exists(Path.Combine(Dir, g_url)))
+                    ' Started from another folder, both still open from the program's folder.
+                    Environment.CurrentDirectory = bin
                     f.ヘルプToolStripMenuItem.PerformClick()
                     Assert.Equal({Dir & " " & g_helpfile}, ReadLog(log, 1))
                     f.標準病名マスタ作業班サイトToolStripMenuItem.PerformClick()
-                    Assert.EndsWith(" " & g_url, ReadLog(log, 2)(1))
+                    Assert.Equal(Dir & " " & g_url, ReadLog(log, 2)(1))
                 End Sub)
         Finally
+            Environment.CurrentDirectory = Dir
             Environment.SetEnvironmentVariable("PATH", path0)
             Directory.Delete(bin, True)
         End Try
