@@ -2,8 +2,6 @@ using System.Collections;
 using System.IO;
 using System.Text;
 
-[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("DisPackEx.Tests")]
-
 /// <summary>
 /// Reads the raw master text and writes the master's binary files in the layout the Read*
 /// methods read back. Used by DisAccess.DevelopProc.
