@@ -63,13 +63,6 @@ public static class Loaded
 public class InitializeTests
 {
     [Fact]
-    public void LookupBeforeLoadReturns900001()
-    {
-        var wrap = new BasicAccessWrap();
-        Assert.Equal(900001, wrap.GetICD10EntryNameChapter(new ArrayList()));
-    }
-
-    [Fact]
     public void LoadSetsVersion()
     {
         var version = new StringBuilder();

@@ -207,7 +207,7 @@ public class UpdateToolTests : IDisposable
 	}
 
 	[Fact]
-	public void NodeInfoUpdatesOnlyMissingOrNewerFiles()
+	public void NodeInfoCountsAMissingFileAsNew()
 	{
 		CommonModule.GApplicationPath = app;
 		bool IsUpdate(string name, string version)
@@ -217,9 +217,7 @@ public class UpdateToolTests : IDisposable
 			node.CheckVersion();
 			return node.IsUpdate();
 		}
-		Assert.True(IsUpdate("SampleApp.exe", "1.0.0.1"));
-		Assert.False(IsUpdate("SampleApp.exe", "1.0.0.0"));
-		Assert.False(IsUpdate("SampleApp.exe", "0.9.9.9"));
+		// Newer and same versions are covered by the shared-folder check.
 		Assert.True(IsUpdate("Missing.dll", "0.1"));
 	}
 }
