@@ -4,8 +4,10 @@ Imports System.Windows.Forms
 Imports ByomeiKunEx
 Imports Xunit
 
-' Each test drives the main form through its own controls and handlers (jobs 1-13, 19 and 20 of
-' the browser issue) on the master converted from stubs/master.
+' Each test drives the main form through its own controls and handlers on the master converted
+' from stubs/master: the start, the four searches, キーワードを減らして検索, the ICD10情報, 索引用語,
+' 代替候補 and 合成候補 panes, column sorting, the two ICD10-2013 dialogs, CSV出力, コピー/貼り付け
+' and the detail boxes' select-all.
 Public Class BrowserTests
 
     Private Shared Function Rgb(c As Color) As String
@@ -140,7 +142,7 @@ Public Class BrowserTests
                 End Try
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")
                 SelectRow(f.ListViewDiseaseResult, "胃腸炎")
-                Assert.Equal({"急性胃腸炎"}, Names(f.ListViewComposition, 0))
+                Assert.Equal({"急性胃腸炎", "慢性胃腸炎"}, Names(f.ListViewComposition, 0))
             End Sub)
     End Sub
 
@@ -169,7 +171,9 @@ Public Class BrowserTests
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")
                 SelectRow(f.ListViewDiseaseResult, "胃腸炎")
                 Priv(f, "ListViewComposition_ColumnClick", f.ListViewComposition, New ColumnClickEventArgs(0))
-                Assert.NotNull(f.ListViewComposition.ListViewItemSorter)
+                Assert.Equal({"急性胃腸炎", "慢性胃腸炎"}, Names(f.ListViewComposition, 0))
+                Priv(f, "ListViewComposition_ColumnClick", f.ListViewComposition, New ColumnClickEventArgs(0))
+                Assert.Equal({"慢性胃腸炎", "急性胃腸炎"}, Names(f.ListViewComposition, 0))
                 Using s As New SelectICD
                     g_kanriCode = "10000011"
                     s.Show()
@@ -198,24 +202,34 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job11_EntryListReturnsTheChosenDisease_FifthDigitPageIsComputed()
+    Public Sub Job11_EntryListReturnsTheChosenDisease_FifthDigitPageShowsTheCategoryPage()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "糖尿病性腎症")
                 SelectRow(f.ListViewDiseaseResult, "糖尿病性腎症")
-                Modal(Sub() f.ButtonICID10List.PerformClick(),
-                      Sub(dialog)
-                          Dim e As EntryListICD10 = CType(dialog, EntryListICD10)
-                          e.ListViewICDEntryList.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = "糖尿病").Selected = True
-                          e.Button2.PerformClick()
-                      End Sub)
+                Dim flag As String = Nothing
+                Dim messages As List(Of String) =
+                    Modal(Sub() f.ButtonICID10List.PerformClick(),
+                          Sub(dialog)
+                              If TypeOf dialog Is ICD105Info Then
+                                  flag = g_hyouji
+                                  dialog.Close()
+                                  Return
+                              End If
+                              Dim e As EntryListICD10 = CType(dialog, EntryListICD10)
+                              e.Button3.PerformClick()
+                              e.ListViewICDEntryList.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = "糖尿病").Selected = True
+                              e.Button2.PerformClick()
+                          End Sub)
+                ' Mono's WebBrowser has no engine and keeps no DocumentText, so the page that ICD105Info
+                ' loads for the flag it was given is fetched again here.
+                Assert.Empty(messages)
+                Assert.Equal("E14", flag)
+                Dim page As New System.Text.StringBuilder
+                Assert.Equal(0, g_DBLib.GetICD10FifthColumnInfo(flag, page))
+                Assert.Contains("<h3>E14 詳細不明の糖尿病 5桁目分類", page.ToString())
                 Assert.True(f.RadioSearchICD10.Checked)
                 Assert.Equal("E149", f.TextBoxDiseaseKeyword.Text)
                 Assert.Equal("糖尿病", f.ListViewDiseaseResult.SelectedItems(0).SubItems(1).Text)
-                g_hyouji = "E14"
-                Using info As New ICD105Info
-                    Dim messages As List(Of String) = Modal(Sub() info.ShowDialog(), Sub(d) d.Close())
-                    Assert.Equal("", String.Join("|", messages))
-                End Using
             End Sub)
     End Sub
 
@@ -296,7 +310,7 @@ Public Class BrowserTests
                 Priv(f, "ListViewDiseaseResult_GotFocus", f.ListViewDiseaseResult, EventArgs.Empty)
                 Priv(f, "ListViewDiseaseResult_Click", f.ListViewDiseaseResult, EventArgs.Empty)
                 Assert.Equal("胃腸炎", f.TextBoxICDDetailName.Text)
-                Assert.Equal({"急性胃腸炎"}, Names(f.ListViewComposition, 0))
+                Assert.Equal({"急性胃腸炎", "慢性胃腸炎"}, Names(f.ListViewComposition, 0))
                 Search(f, f.RadioSearchStdDisease, "感冒")
                 SelectRow(f.ListViewDiseaseResult, "感冒")
                 Priv(f, "ListViewReplaced_ColumnClick", f.ListViewReplaced, New ColumnClickEventArgs(1))

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports ByomeiKunEx
 Imports Xunit
 
-' Jobs 14-18 of the browser issue: the DPC application link, the update tool, help, site,
+' The links to other programs: the DPC application setting and link, the update tool, help, site,
 ' About and 終了, each through the main form's own menu items and buttons. The programs are
 ' started through the native shell32 stand-in, so each test looks for the started process.
 Public Class LinkTests
