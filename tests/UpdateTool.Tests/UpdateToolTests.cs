@@ -210,14 +210,10 @@ public class UpdateToolTests : IDisposable
 	public void NodeInfoCountsAMissingFileAsNew()
 	{
 		CommonModule.GApplicationPath = app;
-		bool IsUpdate(string name, string version)
-		{
-			var nav = new XPathDocument(new StringReader("<file name='" + name + "' version='" + version + "'/>")).CreateNavigator().SelectSingleNode("/file");
-			var node = new NodeInfo(nav);
-			node.CheckVersion();
-			return node.IsUpdate();
-		}
 		// Newer and same versions are covered by the shared-folder check.
-		Assert.True(IsUpdate("Missing.dll", "0.1"));
+		var nav = new XPathDocument(new StringReader("<file name='Missing.dll' version='0.1'/>")).CreateNavigator().SelectSingleNode("/file");
+		var node = new NodeInfo(nav);
+		node.CheckVersion();
+		Assert.True(node.IsUpdate());
 	}
 }
