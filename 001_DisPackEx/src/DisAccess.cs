@@ -2947,7 +2947,8 @@ namespace DisPackEx
 			int intS;
 
             // Strings are compared through ToString(), and the earlier occurrence is kept.
-            // intKetasu shrinks with each removal so the loops stay inside the list.
+            // intKetasu shrinks with each removal so the loops stay inside the list, and intS
+            // steps back so the element moved into the removed slot is compared too.
             int intKetasu=list.Count;
 
 			for(intR=0;intR<intKetasu;intR++)
@@ -2961,6 +2962,7 @@ namespace DisPackEx
 					{
 						list.RemoveAt(intS );
 						intKetasu = intKetasu - 1;	  
+						intS = intS - 1;
 					}
 				}
 			}

@@ -71,6 +71,7 @@ internal partial class DisFileAccess
                             // stay in data. Only 非標準病名 may be empty.
                             if (strList[1] == "" && strList[0] != "非標準病名")
                             {
+                                reader.Close();
                                 return 1;
                             }
 
@@ -112,7 +113,7 @@ internal partial class DisFileAccess
 
         if (File.Exists(path))
         {
-            reader = new BinaryReader(File.OpenRead(path), Encoding.Default);
+            using (reader = new BinaryReader(File.OpenRead(path), Encoding.Default))
             if (reader.PeekChar() != -1)
             {
                 // The file starts with two header strings, and the first is the version. This
@@ -176,7 +177,7 @@ internal partial class DisFileAccess
 
         if (File.Exists(path))
         {
-            reader = new BinaryReader(File.OpenRead(path), Encoding.Default);
+            using (reader = new BinaryReader(File.OpenRead(path), Encoding.Default))
             if (reader.PeekChar() != -1)
             {
                 reader.ReadString();
@@ -227,7 +228,7 @@ internal partial class DisFileAccess
 
         if (File.Exists(path))
         {
-            reader = new BinaryReader(File.OpenRead(path), Encoding.Default);
+            using (reader = new BinaryReader(File.OpenRead(path), Encoding.Default))
             if (reader.PeekChar() != -1)
             {
                 reader.ReadString();
@@ -383,8 +384,8 @@ internal partial class DisFileAccess
             // Pads to a byte width in Encoding.Default, not to a character count. Example: if "病名"
             // takes 2 bytes per character (Length 2, 4 bytes) and len is 10, PadRight(2 - 4 + 10 =
             // 8) adds 6 one-byte spaces, giving 10 bytes. If the text already has len bytes or
-            // more, it is left as is. If the sum is negative, PadRight throws.
-            oValue = oValue.PadRight(nLen - ByteLen + len);
+            // more, it is left as is.
+            oValue = oValue.PadRight(Math.Max(nLen, nLen - ByteLen + len));
         }
 
         return;
@@ -621,7 +622,7 @@ internal partial class DisFileAccess
 
         if (File.Exists(path))
         {
-            reader = new BinaryReader(File.OpenRead(path), Encoding.Default);
+            using (reader = new BinaryReader(File.OpenRead(path), Encoding.Default))
             if (reader.PeekChar() != -1)
             {
                 reader.ReadString();
@@ -667,7 +668,7 @@ internal partial class DisFileAccess
 
         if (File.Exists(path))
         {
-            reader = new BinaryReader(File.OpenRead(path), Encoding.Default);
+            using (reader = new BinaryReader(File.OpenRead(path), Encoding.Default))
             if (reader.PeekChar() != -1)
             {
                 reader.ReadString();

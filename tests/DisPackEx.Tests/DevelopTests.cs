@@ -71,4 +71,13 @@ public class DevelopTests
         Assert.Equal(500003, MasterFixture.Develop(empty, empty));
         Assert.Empty(Directory.GetFileSystemEntries(empty));
     }
+
+    // insertSpace pads to a byte width; text already wider, even by more than the width, is kept.
+    [Fact]
+    public void InsertSpaceKeepsTextWiderThanTheWidth()
+    {
+        string text = "病名";
+        DisFileAccess.insertSpace(ref text, 1);
+        Assert.Equal("病名", text);
+    }
 }
