@@ -12,13 +12,14 @@ Partial Public Class ByomeiKunEx_Main
     ''' Settings assigned before that point keep their new values.
     ''' </summary>
     Private Function ReadBaseINF(ByVal fileName As String) As Short
+        Dim allData As StreamReader = Nothing
         Try
             ReadBaseINF = -1
             ' FileShare.Read lets other programs read the settings file while it is open here.
             Dim fr As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
             ' Encoding.Default is the system ANSI code page, so the file must be saved in that
             ' encoding for the Japanese key names to match.
-            Dim allData As StreamReader = New StreamReader(fr, Encoding.Default)
+            allData = New StreamReader(fr, Encoding.Default)
             ' A new table replaces any earlier one, so settings from a previous call are not
             ' carried over.
             g_iniF = New Hashtable()
@@ -34,8 +35,8 @@ Partial Public Class ByomeiKunEx_Main
                 If data IsNot Nothing AndAlso data.Length = 2 Then
                     Call DelDbQuotation(data(0))
                     Call DelDbQuotation(data(1))
-                    ' An exact repeat of a key keeps its first value.
-                    If g_iniF.ContainsKey(data(0)) = False Then
+                    ' A repeat of a key, spaces around it aside, keeps its first value.
+                    If g_iniF.ContainsKey(Trim(data(0))) = False Then
                         '連想配列に値を追加
                         g_iniF.Add(Trim(data(0)), Trim(data(1)))
                     End If
@@ -183,12 +184,12 @@ Partial Public Class ByomeiKunEx_Main
 
             '診断群分類アプリケーションパスの設定取得
             If g_iniF.ContainsKey("診断群分類アプリケーション") = True Then
-                ' The existence flag is set from the path as written, before it is made absolute,
-                ' so a relative path is checked against the current directory rather than the
-                ' application folder.
+                ' The existence flag is set before the path is made absolute, so a relative path
+                ' is checked here in the application folder, as the rule below makes it absolute.
                 g_ExeFile = g_iniF("診断群分類アプリケーション").ToString()
                 '診断群分類アプリケーションが存在するかチェック
-                If Dir(g_ExeFile) = "" OrElse g_ExeFile.Trim() = "" Then
+                If Dir(If(InStr(g_ExeFile, ":\") = 0 AndAlso Not IO.Path.IsPathRooted(g_ExeFile), My.Application.Info.DirectoryPath + "\", "") + g_ExeFile) = "" _
+                    OrElse g_ExeFile.Trim() = "" Then
                     g_fukuFlg = False
                 Else
                     g_fukuFlg = True
@@ -662,7 +663,8 @@ Partial Public Class ByomeiKunEx_Main
             ReadBaseINF = 0
         Catch ex As Exception
             ' Any exception, such as a missing file or a failed CInt, gives the same -1 as a
-            ' missing key.
+            ' missing key. The reader, and with it the file, is closed.
+            If allData IsNot Nothing Then allData.Close()
             ReadBaseINF = -1
         End Try
     End Function

@@ -166,15 +166,14 @@ Partial Public Class ByomeiKunEx_Main
                 Exit Function
             End Try
 
-            ' Only these two codes abort. Any other non-zero return from either search falls
-            ' through and is treated like success.
-            If intRet = 800011 Then
+            ' Any code other than success or no hit from either search aborts with its message.
+            If intRet <> 0 And intRet <> 100011 Then
                 Me.Cursor = Cursors.Arrow
                 ShowMessage(CStr(intRet))
                 Exit Function
             End If
 
-            If Search_user = 800131 Then
+            If Search_user <> 0 And Search_user <> 100131 Then
                 Me.Cursor = Cursors.Arrow
                 ShowMessage(CStr(Search_user))
                 Exit Function
@@ -602,6 +601,7 @@ Partial Public Class ByomeiKunEx_Main
     End Sub
 
     Private Sub CSVOut(ByVal fileName As String)
+        Dim sw As System.IO.StreamWriter = Nothing
 
         Try
 
@@ -612,7 +612,7 @@ Partial Public Class ByomeiKunEx_Main
             Dim fs As New System.IO.FileStream(fileName, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.Write)
             ' Encoding.Default writes in the system ANSI code page, not UTF-8. Values are joined
             ' with commas without quoting or escaping.
-            Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Default)
+            sw = New System.IO.StreamWriter(fs, System.Text.Encoding.Default)
 
             'ライン書き込み
             If m_searchType = DiseaseSearchType.Modified Then
@@ -740,6 +740,8 @@ Partial Public Class ByomeiKunEx_Main
             fs.Close()
 
         Catch ex As Exception
+            ' The writer also closes the stream, so the file is not left locked.
+            If sw IsNot Nothing Then sw.Close()
 
             MsgBox("致命的なエラーが発生しました" & vbNewLine & Err.Number & vbNewLine & Err.Description, vbCritical, m_msgbox_title)
             Exit Sub

@@ -76,6 +76,11 @@ Public Class BrowserTests
                 SelectRow(f.ListViewDiseaseResult, "感冒様症状")
                 Assert.Equal("感冒様症状", f.TextBoxICDDetailName.Text)
                 Assert.Equal(0, f.ListViewDiseaseIndex.Items.Count)
+                ' A code other than no hit (here 900001 from a library not loaded) is shown, and the
+                ' cursor comes back.
+                g_DBLib = New DispackExWrap.BasicAccessWrap
+                Assert.Equal({"900001" & vbCrLf & ByomeiKunEx.My.MySettings.Default("E900001")}, Search(f, f.RadioSearchWithUserDisease, "感冒"))
+                Assert.Equal(Cursors.Arrow, f.Cursor)
             End Sub)
     End Sub
 
