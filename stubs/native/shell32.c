@@ -67,14 +67,19 @@ int ShellExecuteA(int hwnd, const char *lpOperation, const char *lpFile,
 {
     char *argv[66];
     char prog[4096];
-    char *buf;
+    char file[4096];
+    char *buf, *c;
     size_t flen;
     int argc = 0;
     pid_t pid;
 
     (void)hwnd; (void)lpOperation; (void)nShowCmd;
-    if (lpFile == NULL || *lpFile == '\0')
+    if (lpFile == NULL || *lpFile == '\0' || strlen(lpFile) >= sizeof(file))
         return 2;
+    /* a backslash separates folders, as on Windows ("<exe folder>\fukuro-kun.exe") */
+    for (strcpy(file, lpFile), c = file; *c; c++)
+        if (*c == '\\') *c = '/';
+    lpFile = file;
 
     flen = strlen(lpFile);
     if (flen > 4 && strcasecmp(lpFile + flen - 4, ".exe") == 0) {
