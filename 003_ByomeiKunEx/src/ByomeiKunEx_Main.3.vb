@@ -184,21 +184,19 @@ Partial Public Class ByomeiKunEx_Main
 
             '診断群分類アプリケーションパスの設定取得
             If g_iniF.ContainsKey("診断群分類アプリケーション") = True Then
-                ' The existence flag is set before the path is made absolute, so a relative path
-                ' is checked here in the application folder, as the rule below makes it absolute.
                 g_ExeFile = g_iniF("診断群分類アプリケーション").ToString()
-                '診断群分類アプリケーションが存在するかチェック
-                If Dir(If(InStr(g_ExeFile, ":\") = 0 AndAlso Not IO.Path.IsPathRooted(g_ExeFile), My.Application.Info.DirectoryPath + "\", "") + g_ExeFile) = "" _
-                    OrElse g_ExeFile.Trim() = "" Then
-                    g_fukuFlg = False
-                Else
-                    g_fukuFlg = True
-                End If
-                ' The stored path is made absolute here. RunAtApplication checks this absolute
+                ' The stored path is made absolute first, so the existence flag below is set in the
+                ' application folder for a relative path. RunAtApplication checks this absolute
                 ' path again before launching.
                 If InStr(g_ExeFile, ":\") = 0 AndAlso Not IO.Path.IsPathRooted(g_ExeFile) Then
                     '相対パス指定の場合、フルパスを設定する
                     g_ExeFile = My.Application.Info.DirectoryPath + "\" + g_ExeFile
+                End If
+                '診断群分類アプリケーションが存在するかチェック
+                If Dir(g_ExeFile) = "" OrElse g_iniF("診断群分類アプリケーション").ToString().Trim() = "" Then
+                    g_fukuFlg = False
+                Else
+                    g_fukuFlg = True
                 End If
             Else
                 Exit Function
