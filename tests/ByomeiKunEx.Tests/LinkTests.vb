@@ -38,8 +38,10 @@ Public Class LinkTests
         Dim installed As Object = settings("デフォルトふくろうくんインストール先")
         Try
             Run(Sub(f)
-                    ' Not at the default place: the search starts and its cancel finds nothing.
-                    Using cancel As New Timer With {.Interval = 100}
+                    ' Not at the default place: the search starts and its cancel finds nothing. The
+                    ' cancel is clicked as soon as the progress window is up, before any folder of
+                    ' this machine is walked.
+                    Using cancel As New Timer With {.Interval = 1}
                         AddHandler cancel.Tick, Sub()
                                                     For Each p As DialogProgress In Application.OpenForms.OfType(Of DialogProgress)().ToArray()
                                                         p.Button1.PerformClick()

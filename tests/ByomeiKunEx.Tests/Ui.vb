@@ -83,8 +83,10 @@ Public Module Ui
                 End Try
             End Sub)
         ui.SetApartmentState(ApartmentState.STA)
+        ' A window left waiting for an answer fails the test instead of holding up the run.
+        ui.IsBackground = True
         ui.Start()
-        ui.Join()
+        If Not ui.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("UI thread still running after 2 minutes")
         If failure IsNot Nothing Then Throw New Exception("UI thread failed", failure)
     End Sub
 
