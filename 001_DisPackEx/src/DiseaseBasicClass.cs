@@ -20,7 +20,7 @@ namespace DisPackEx
 			str1 = struct1.szDiseasemanagementnumber;
 			str2 = struct2.szDiseasemanagementnumber;
 			
-			num1 = ((CaseInsensitiveComparer) new CaseInsensitiveComparer()).Compare(str1, str2);
+			num1 = new CaseInsensitiveComparer().Compare(str1, str2);
 			
 			// Keeps this comparer reachable until the comparison returns.
 			GC.KeepAlive(this);

@@ -20,7 +20,7 @@ namespace DisPackEx
 			str1 = struct1.diseasemanagementnumber;
 			str2 = struct2.diseasemanagementnumber;
 			
-			num1 = ((IComparer) new CaseInsensitiveComparer()).Compare(str1, str2);
+			num1 = new CaseInsensitiveComparer().Compare(str1, str2);
 			
 			// Keeps this comparer reachable until the comparison returns.
 			GC.KeepAlive(this);

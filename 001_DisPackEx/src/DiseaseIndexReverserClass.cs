@@ -20,7 +20,7 @@ namespace DisPackEx
 			ra = tmp0.diseasemanagementnumber;
 			rb = tmp1.diseasemanagementnumber;
 			
-            retval = ((IComparer) new CaseInsensitiveComparer()).Compare(ra, rb);
+            retval = new CaseInsensitiveComparer().Compare(ra, rb);
 			
 			// Keeps this comparer reachable until the comparison returns.
 			GC.KeepAlive(this);

@@ -21,7 +21,7 @@ namespace DisPackEx
 			ra = structx.nameofdiseasenotationkatakana;
 			rb = structy.nameofdiseasenotationkatakana;
 			
-            retval = ((IComparer) new CaseInsensitiveComparer()).Compare(ra, rb);
+            retval = new CaseInsensitiveComparer().Compare(ra, rb);
             // Keeps this comparer reachable until the comparison returns.
             GC.KeepAlive(this);
             return retval;

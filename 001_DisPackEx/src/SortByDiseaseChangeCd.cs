@@ -22,7 +22,7 @@ namespace DisPackEx
 			rb = tmp1.cordfornameofdiseaseexchange;
 			
 			
-            retval = ((IComparer) new CaseInsensitiveComparer()).Compare(ra, rb);
+            retval = new CaseInsensitiveComparer().Compare(ra, rb);
 
             // Keeps this comparer reachable until the comparison returns.
             GC.KeepAlive(this);

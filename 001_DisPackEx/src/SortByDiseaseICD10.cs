@@ -21,7 +21,7 @@ namespace DisPackEx
 			ra = tmp0.icd10;
 			rb = tmp1.icd10;
 			
-            retval = ((IComparer) new CaseInsensitiveComparer()).Compare(ra, rb);
+            retval = new CaseInsensitiveComparer().Compare(ra, rb);
             // Keeps this comparer reachable until the comparison returns.
             GC.KeepAlive(this);
             return retval;

@@ -21,7 +21,7 @@ namespace DisPackEx
 			ra = tmp0.diseasemanagementnumber;
 			rb = tmp1.diseasemanagementnumber;
 			
-            retVal = ((IComparer) new CaseInsensitiveComparer()).Compare(ra, rb);
+            retVal = new CaseInsensitiveComparer().Compare(ra, rb);
 
             // Keeps this comparer reachable until the comparison returns.
             GC.KeepAlive(this);

@@ -20,7 +20,7 @@ namespace DisPackEx
 			ra = structx.from;
 			rb = structy.from;
 			
-            retval = ((IComparer) new CaseInsensitiveComparer()).Compare(ra, rb);
+            retval = new CaseInsensitiveComparer().Compare(ra, rb);
             // Keeps this comparer reachable until the comparison returns.
             GC.KeepAlive(this);
             return retval;
