@@ -2363,7 +2363,7 @@ namespace DisPackEx
                         if (j >= 0)
                         {
                             //濁点付き文字に置き換え、濁点の1文字を読み飛ばす
-                            strHankaku_Zenkaku += strDAkutentuki.Substring(Convert.ToInt32(j / 3), 1);   
+                            strHankaku_Zenkaku += strDAkutentuki.Substring(j / 3, 1);   
                             // Skipping the mark keeps it from being copied again as a separate
                             // character.
                             intCount = intCount + 1;
@@ -3438,7 +3438,7 @@ namespace DisPackEx
                 do
                 {
                     //二分探索するため新たに変数に格納
-                    i = (int)((k + j) / 2);
+                    i = (k + j) / 2;
 
                     DispackExStruct.StructDiseaseSub objDiseaseSub = g_StructDiseaseSub[i];
 
@@ -3483,7 +3483,7 @@ namespace DisPackEx
                 do
                 {
                     //二分探索するため変数に格納
-                    i = (int)((k + j) / 2);
+                    i = (k + j) / 2;
                     DispackExStruct.StructICDEntryMember objICDEntryMember = g_StructICDEntryIndex[i];
 
                     //エントリー逆引き索引の検索対象とICDコードの比較
@@ -3824,7 +3824,7 @@ namespace DisPackEx
             {
                 do
                 {
-                    i = (int)((k + j) / 2);
+                    i = (k + j) / 2;
 
                     DispackExStruct.StructModifierMaster objModifierMaster = g_StructModifierMaster[i];
 
@@ -4007,7 +4007,7 @@ namespace DisPackEx
                 do
                 {
                     //二分探索するため変数に格納
-                    i = (int)((k + j) / 2);
+                    i = (k + j) / 2;
                     DispackExStruct.StructICDEntryMember objICDEntryMember = g_StructICDEntryIndex[i];
 
                     //エントリー逆引き索引の検索対象とICDコードの比較
@@ -4216,7 +4216,7 @@ namespace DisPackEx
                             // Over the cap, the first maxRetrieveNum rows are returned and numOver
                             // is true. Example: 50 hits with a cap of 20 return rows 0–19.
                             DispackExStruct.StructDiseaseDetail[] retValA =
-                                (DispackExStruct.StructDiseaseDetail[])((ArrayList)NonStdDisease.GetRange(0, maxRetrieveNum)).ToArray(typeof(DispackExStruct.StructDiseaseDetail));
+                                (DispackExStruct.StructDiseaseDetail[])NonStdDisease.GetRange(0, maxRetrieveNum).ToArray(typeof(DispackExStruct.StructDiseaseDetail));
 
                             list.Add(retValA);
                             numOver.Add(true);
@@ -4439,7 +4439,7 @@ namespace DisPackEx
                 {
                     // Over the cap, the first nMaxRetrieveNum rows are returned in index order and
                     // NumOver is true.
-                    resultArr = (DispackExStruct.StructModifier[])((ArrayList)buf.GetRange(0, nMaxRetrieveNum)).ToArray(typeof(DispackExStruct.StructModifier));
+                    resultArr = (DispackExStruct.StructModifier[])buf.GetRange(0, nMaxRetrieveNum).ToArray(typeof(DispackExStruct.StructModifier));
                     listStructModifierDetail.Add(resultArr);
                     NumOver.Add(true);
 
