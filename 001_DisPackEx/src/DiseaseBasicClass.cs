@@ -9,22 +9,22 @@ namespace DisPackEx
 	{
 		int System.Collections.IComparer.Compare(object x, object y)
 		{
-			DispackExStruct.StructDiseaseBasic struct1;
-			DispackExStruct.StructDiseaseBasic struct2;
-			string str1;
-			string str2;
-			int num1;
+			DispackExStruct.StructDiseaseBasic structx;
+			DispackExStruct.StructDiseaseBasic structy;
+			string ra;
+			string rb;
+			int retval;
 			
-			struct1 = (DispackExStruct.StructDiseaseBasic)x;
-			struct2 = (DispackExStruct.StructDiseaseBasic)y;
-			str1 = struct1.szDiseasemanagementnumber;
-			str2 = struct2.szDiseasemanagementnumber;
+			structx = (DispackExStruct.StructDiseaseBasic)x;
+			structy = (DispackExStruct.StructDiseaseBasic)y;
+			ra = structx.szDiseasemanagementnumber;
+			rb = structy.szDiseasemanagementnumber;
 			
-			num1 = new CaseInsensitiveComparer().Compare(str1, str2);
+			retval = new CaseInsensitiveComparer().Compare(ra, rb);
 			
 			// Keeps this comparer reachable until the comparison returns.
 			GC.KeepAlive(this);
-			return num1;
+			return retval;
 		}
 	}
 }

@@ -9,22 +9,22 @@ namespace DisPackEx
 	{
 		int System.Collections.IComparer.Compare(object x, object y)
 		{
-			DispackExStruct.StructDiseaseDetail struct1;
-			DispackExStruct.StructDiseaseDetail struct2;
-			string str1;
-			string str2;
-			int num1;
+			DispackExStruct.StructDiseaseDetail structx;
+			DispackExStruct.StructDiseaseDetail structy;
+			string ra;
+			string rb;
+			int retval;
 			
-			struct1 = (DispackExStruct.StructDiseaseDetail)x;
-			struct2 = (DispackExStruct.StructDiseaseDetail)y;
-			str1 = struct1.diseasemanagementnumber;
-			str2 = struct2.diseasemanagementnumber;
+			structx = (DispackExStruct.StructDiseaseDetail)x;
+			structy = (DispackExStruct.StructDiseaseDetail)y;
+			ra = structx.diseasemanagementnumber;
+			rb = structy.diseasemanagementnumber;
 			
-			num1 = new CaseInsensitiveComparer().Compare(str1, str2);
+			retval = new CaseInsensitiveComparer().Compare(ra, rb);
 			
 			// Keeps this comparer reachable until the comparison returns.
 			GC.KeepAlive(this);
-			return num1;
+			return retval;
 		}
 	}
 }
