@@ -396,18 +396,16 @@ internal partial class DisFileAccess
         string text = oValue;
         
 
-        int result = 0;
-        int checkResult;
+        int result;
         // Blank input returns 1 and leaves nstrList unchanged.
         if (IsStrEmpty(oValue) == 0)
         {
-            checkResult = result;
+            result = 0;
         }
         else
         {
-            checkResult = 1;
+            result = 1;
         }
-        result = checkResult;
         if (result == 0)
         {
             int separatorPos;
@@ -465,7 +463,6 @@ internal partial class DisFileAccess
     {
         BinaryReader reader = null;
         StructDiseaseDetail diseaseDetail;
-        int returnPrm;
         
         try
         {
@@ -550,17 +547,14 @@ internal partial class DisFileAccess
                         structDiseaseDetail.Add(position, diseaseDetail);
                     }
 
-                    returnPrm = 0;
-                    return returnPrm;
+                    return 0;
                 }
 
-                returnPrm = 1;
-                return returnPrm;
+                return 1;
             }
             else
             {
-                returnPrm = 1;
-                return returnPrm;
+                return 1;
             }
         }
         catch (Exception ex)
@@ -722,7 +716,6 @@ internal partial class DisFileAccess
     {
         BinaryReader reader = null;
         StructModifier modifier;
-        int returnPrm;
 
         try
         {
@@ -772,17 +765,14 @@ internal partial class DisFileAccess
                         structModifier.Add(position, modifier);
                     }
 
-                    returnPrm = 0;
-                    return returnPrm;
+                    return 0;
                 }
 
-                returnPrm = 1;
-                return returnPrm;
+                return 1;
             }
             else
             {
-                returnPrm = 1;
-                return returnPrm;
+                return 1;
             }
         }
         catch (Exception ex)
