@@ -921,12 +921,10 @@ namespace DisPackEx
 
                             string tmpFromstructICDEntryMemberTaxonomy = tmpstructICDEntryMemberTaxonomy.from;
 
-                            string tmpDisStructICDEntryMemberTaxonomy = tmpstructICDEntryMemberTaxonomy.To;
+                            string tmpTostructICDEntryMemberTaxonomy = tmpstructICDEntryMemberTaxonomy.To;
 
-                            // The names are crossed: tmpFromstructICDEntryMember holds the row's
-                            // chapter, and tmpChapterstructICDEntryMember holds the row's from.
-                            string tmpFromstructICDEntryMember = tmpstructICDEntryMember.chapter;
-                            string tmpChapterstructICDEntryMember = tmpstructICDEntryMember.from;
+                            string tmpChapterstructICDEntryMember = tmpstructICDEntryMember.chapter;
+                            string tmpFromstructICDEntryMember = tmpstructICDEntryMember.from;
 
                             //下位分類以外が出たら終了する
                             if (tmpDivstructICDEntryMember != "3")
@@ -940,16 +938,16 @@ namespace DisPackEx
                             // A row belongs to this block when the chapters are equal and
                             // block.from <= row.from <= block.To under String.Compare. Example:
                             // block A00–A09 takes A05 but not A10.
-                            if (tmpChapterstructICDEntryMemberTaxonomy == tmpFromstructICDEntryMember &&
+                            if (tmpChapterstructICDEntryMemberTaxonomy == tmpChapterstructICDEntryMember &&
                                 string.Compare(tmpFromstructICDEntryMemberTaxonomy,
-                                      tmpChapterstructICDEntryMember) <= 0 &&
-                                string.Compare(tmpChapterstructICDEntryMember,
-                                       tmpDisStructICDEntryMemberTaxonomy) <= 0)
+                                      tmpFromstructICDEntryMember) <= 0 &&
+                                string.Compare(tmpFromstructICDEntryMember,
+                                       tmpTostructICDEntryMemberTaxonomy) <= 0)
                             {
                                 tmpIcdEntryList.Add(tmpstructICDEntryMember);
                             }
                             else if (string.Compare(tmpChapterstructICDEntryMemberTaxonomy.PadLeft(3, '0'),
-                                tmpFromstructICDEntryMember.PadLeft(3, '0')) > 0)
+                                tmpChapterstructICDEntryMember.PadLeft(3, '0')) > 0)
                             {
                                 // Rows of an earlier chapter can no longer match any later block,
                                 // so they are removed. The index steps back so the row that moves
@@ -960,11 +958,11 @@ namespace DisPackEx
                                 intCnt2 = intCnt2 - 1;
                             }
                             else if (string.Compare(tmpChapterstructICDEntryMemberTaxonomy.PadLeft(3, '0'),
-                                tmpFromstructICDEntryMember.PadLeft(3, '0')) < 0 ||
+                                tmpChapterstructICDEntryMember.PadLeft(3, '0')) < 0 ||
 
-                                tmpChapterstructICDEntryMemberTaxonomy == tmpFromstructICDEntryMember &&
-                                string.Compare(tmpChapterstructICDEntryMember,
-                                       tmpDisStructICDEntryMemberTaxonomy) > 0)
+                                tmpChapterstructICDEntryMemberTaxonomy == tmpChapterstructICDEntryMember &&
+                                string.Compare(tmpFromstructICDEntryMember,
+                                       tmpTostructICDEntryMemberTaxonomy) > 0)
                             {
                                 // A later chapter, or the same chapter past block.To, means no
                                 // further row can match this block, because the list is ordered.
@@ -1038,37 +1036,32 @@ namespace DisPackEx
                             DispackExStruct.StructICDEntryMember tmpstructICDEntryMemberTaxonomy =
                                  structICDEntry[intCnt].macrotaxonomy[intCnt1].lowrankingmember[intCnt2];
 
-                            // As in GetSyoubunnrui, the names are crossed.
-                            // tmpFromstructICDEntryMemberTaxonomy is the group's chapter,
-                            // tmpDisStructICDEntryMemberTaxonomy is the group's from,
-                            // tmpFromstructICDEntryMember is the row's chapter, and
-                            // tmpChapterstructICDEntryMember is the row's from.
-                            string tmpFromstructICDEntryMemberTaxonomy = tmpstructICDEntryMemberTaxonomy.chapter;
-                            string tmpDisStructICDEntryMemberTaxonomy = tmpstructICDEntryMemberTaxonomy.from;
-                            string tmpFromstructICDEntryMember = tmpstructICDEntryMember.chapter;
-                            string tmpChapterstructICDEntryMember = tmpstructICDEntryMember.from;
+                            string tmpChapterstructICDEntryMemberTaxonomy = tmpstructICDEntryMemberTaxonomy.chapter;
+                            string tmpFromstructICDEntryMemberTaxonomy = tmpstructICDEntryMemberTaxonomy.from;
+                            string tmpChapterstructICDEntryMember = tmpstructICDEntryMember.chapter;
+                            string tmpFromstructICDEntryMember = tmpstructICDEntryMember.from;
 
                             // Substring needs the row's from to be at least as long as the group's
                             // from. A shorter one makes Substring throw
                             // ArgumentOutOfRangeException.
                             if (tmpDivstructICDEntryMember == "4" &&
-                                tmpFromstructICDEntryMember == tmpFromstructICDEntryMemberTaxonomy &&
-                                tmpDisStructICDEntryMemberTaxonomy == tmpChapterstructICDEntryMember.Substring(0, tmpDisStructICDEntryMemberTaxonomy.Length))
+                                tmpChapterstructICDEntryMember == tmpChapterstructICDEntryMemberTaxonomy &&
+                                tmpFromstructICDEntryMemberTaxonomy == tmpFromstructICDEntryMember.Substring(0, tmpFromstructICDEntryMemberTaxonomy.Length))
                             {
                                 tmpIcdEntryList.Add(tmpstructICDEntryMember);
                             }
                             else if (tmpDivstructICDEntryMember == "4" &&
-                                string.Compare(tmpFromstructICDEntryMemberTaxonomy.PadLeft(3, '0'),
-                                    tmpFromstructICDEntryMember.PadLeft(3, '0')) > 0)
+                                string.Compare(tmpChapterstructICDEntryMemberTaxonomy.PadLeft(3, '0'),
+                                    tmpChapterstructICDEntryMember.PadLeft(3, '0')) > 0)
                             {
                                 // Code rows of an earlier chapter are removed, and the index steps
                                 // back so the next row is not skipped.
                                 icdEntryMemberList.RemoveAt(intCnt3);
                                 intCnt3 = intCnt3 - 1;
                             }
-                            else if (string.Compare(tmpChapterstructICDEntryMember.Substring(0,
-                                    tmpDisStructICDEntryMemberTaxonomy.Length),
-                                    tmpDisStructICDEntryMemberTaxonomy) > 0)
+                            else if (string.Compare(tmpFromstructICDEntryMember.Substring(0,
+                                    tmpFromstructICDEntryMemberTaxonomy.Length),
+                                    tmpFromstructICDEntryMemberTaxonomy) > 0)
                             {
                                 // Once the row's leading part sorts after the group's from, later
                                 // rows cannot match this group either.
