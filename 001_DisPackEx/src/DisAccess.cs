@@ -3045,9 +3045,9 @@ namespace DisPackEx
             char[] semi = { ';' };
             char[] pf = { '=' };
             String tmpStr;
-			ArrayList ETC3 = new ArrayList();
-            ArrayList ETC4 = new ArrayList();
-            ETC3 = new ArrayList();
+			ArrayList listCandidatePluralICD = new ArrayList();
+            ArrayList numOver = new ArrayList();
+            listCandidatePluralICD = new ArrayList();
 
             if (!g_Initialize)
             {
@@ -3056,7 +3056,7 @@ namespace DisPackEx
             }
 
             //施策マスタ区分="2"傷病名構造台帳
-            if (SearchDisease("2", strDiseaseNameNo, "", "1,2,3", -1, detailsArrayList, ETC4) != 0)
+            if (SearchDisease("2", strDiseaseNameNo, "", "1,2,3", -1, detailsArrayList, numOver) != 0)
             {
                //戻り値の判定
                 return g_LngErrorCode;
@@ -3132,13 +3132,13 @@ namespace DisPackEx
 					    }
 
 
-					    ETC3.Add(structCandidatePluralICD);
+					    listCandidatePluralICD.Add(structCandidatePluralICD);
 					}
 				}
 			}
 
 			DispackExStruct.StructCandidatePluralICD[] buf_StructCandidatePluralICD;
-			buf_StructCandidatePluralICD = (DispackExStruct.StructCandidatePluralICD[])ETC3.ToArray(typeof(DispackExStruct.StructCandidatePluralICD));
+			buf_StructCandidatePluralICD = (DispackExStruct.StructCandidatePluralICD[])listCandidatePluralICD.ToArray(typeof(DispackExStruct.StructCandidatePluralICD));
 			// One array is always added, and the method returns 0 even when every candidate field
 			// was empty.
 			lstStructCandidatePluralICD.Add(buf_StructCandidatePluralICD);
