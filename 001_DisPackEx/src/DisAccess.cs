@@ -1635,10 +1635,10 @@ namespace DisPackEx
 
             // Hashtable compares keys with Equals, so the table must have been filled with Int64
             // keys. A boxed int of the same value would not be found.
-            object Add = (DispackExStruct.StructDiseaseDetail)g_structDiseaseDetail[detailedinformationdataposition];
+            object objDiseaseDetail = (DispackExStruct.StructDiseaseDetail)g_structDiseaseDetail[detailedinformationdataposition];
             
             //非値判定
-            if(Add == null)
+            if(objDiseaseDetail == null)
             {
                 // 100022 means the position is not in the table.
                 g_LngErrorCode = 100022;//指定データが0件
@@ -1646,7 +1646,7 @@ namespace DisPackEx
             }
 
             //傷病名検索情報リストに格納する
-            liststructDiseaseDetail.Add(Add);
+            liststructDiseaseDetail.Add(objDiseaseDetail);
 
             return 0;
         }
@@ -4474,10 +4474,10 @@ namespace DisPackEx
             }
 
             //ポインタ情報を格納
-            object Add = (DispackExStruct.StructModifier)g_structModifier[detailedinformationdataposition];
+            object objModifier = (DispackExStruct.StructModifier)g_structModifier[detailedinformationdataposition];
 
             //非値判定
-            if (Add == null)
+            if (objModifier == null)
             {
                 // 100152 means no entry at this position. Keys must be Int64 to be found, as in
                 // GetDiseaseDetail.
@@ -4486,7 +4486,7 @@ namespace DisPackEx
             }
 
             //修飾部情報リストに格納する
-            listStructModifierDetail.Add(Add);
+            listStructModifierDetail.Add(objModifier);
 
             return 0;
         }
