@@ -230,7 +230,6 @@ Public Class MainForm
     Private Function IsExists() As Boolean
         ' Each Exit Function below returns the function's default value, False, so the first
         ' missing item stops the checks with one message.
-        Dim Retvalue As Boolean = False
         Dim path As String
 
         path = TextSelectFolder.Text
@@ -253,9 +252,7 @@ Public Class MainForm
         ' The output folder is checked only after every source item is found.
         If Not IsExistDirectory(TextSelectOutputFolder.Text) Then Exit Function
 
-        Retvalue = True
-
-        Return Retvalue
+        Return True
 
     End Function
     ''' <summary>
