@@ -55,7 +55,7 @@ Public Class DialogProgress
         Catch ex As Exception
             ' If DevelopmentTool throws, iRet was never assigned and stays 0; Exit Sub then skips
             ' the result assignment below.
-            MainForm.err = False
+            MainForm.succeeded = False
 
             MainForm.iRet = iRet
 

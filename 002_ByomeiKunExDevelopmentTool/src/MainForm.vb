@@ -4,7 +4,7 @@ Public Class MainForm
     Dim retDirectory As Int16
     Public result As Integer
     Public iRet As Integer
-    Public err As Boolean
+    Public succeeded As Boolean
 
     Private Sub MainForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         '画面タイトル
@@ -265,8 +265,8 @@ Public Class MainForm
         Dim Now1 As DateTime
         Dim Now2 As DateTime
 
-        ' Only the failure branch clears err, so the completion message appears only on success.
-        err = True
+        ' Only the failure branch clears succeeded, so the completion message appears only on success.
+        succeeded = True
         If TextSelectFolder.TextLength = 0 Then
             MsgBox(My.Resources.SelectFolder, vbInformation, My.Application.Info.Title + " Ver." + My.Application.Info.Version.ToString)
             Exit Sub
@@ -298,7 +298,7 @@ Public Class MainForm
         ' A non-zero result means the run failed. Codes 500001 to 500003 have their own messages,
         ' and any other code is shown as the E1 setting followed by the number.
         If result <> 0 Then
-            err = False
+            succeeded = False
 
             Select Case iRet
 
@@ -315,7 +315,7 @@ Public Class MainForm
         End If
 
         Now2 = Now
-        If err Then
+        If succeeded Then
             MsgBox("展開が終了しました" + vbNewLine + "　開始：" + Now1.ToString + vbNewLine + "　終了：" + Now2.ToString, vbInformation, My.Application.Info.Title + " Ver." + My.Application.Info.Version.ToString)
         End If
 
