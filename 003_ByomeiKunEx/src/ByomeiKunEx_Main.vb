@@ -4,7 +4,6 @@ Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports DispackExStruct
 Imports System.Runtime.InteropServices
-Imports DispackExWrap.DLL_Manager.DataControl
 Imports System.ComponentModel
 Imports System.Security.Permissions
 
