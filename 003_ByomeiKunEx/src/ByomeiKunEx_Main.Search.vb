@@ -501,12 +501,12 @@ Partial Public Class ByomeiKunEx_Main
 
         If detail.icd10 = detail.icd10_2013 Then
             If detail.pluralicd10classificationcord <> detail.pluralIcd10_2013ClassIficationCode Then
-                Return 2
+                Return HighlightType.DiffPlularCode
             Else
-                Return 0
+                Return HighlightType.None
             End If
         Else
-            Return 1
+            Return HighlightType.DiffCode
         End If
 
     End Function
