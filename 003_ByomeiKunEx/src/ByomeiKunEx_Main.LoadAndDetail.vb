@@ -254,8 +254,8 @@ Partial Public Class ByomeiKunEx_Main
     ''' "R,G,B"形式の色を取得する
     ''' </summary>
     Private Function GetColor(ByVal colorParam As String) As System.Drawing.Color
-        Dim str() As String = colorParam.Split(","c)
-        Return System.Drawing.Color.FromArgb(CByte(str(0)), CByte(str(1)), CByte(str(2)))
+        Dim colorParts() As String = colorParam.Split(","c)
+        Return System.Drawing.Color.FromArgb(CByte(colorParts(0)), CByte(colorParts(1)), CByte(colorParts(2)))
     End Function
 
 #End Region
@@ -333,13 +333,13 @@ Partial Public Class ByomeiKunEx_Main
 
         On Error Resume Next
 
-        Dim hw = ListViewDiseaseResult.Columns(e.Column)
+        Dim clickedColumn = ListViewDiseaseResult.Columns(e.Column)
 
         ' In the normal search modes column 0 cannot be sorted; in Modified mode column 6 cannot.
         ' Clicking the current column again flips the order, and a new column always starts
         ' descending (m_Convert True).
         If (m_searchType <> DiseaseSearchType.Modified) Then
-            If (hw.Index = 0) Then
+            If (clickedColumn.Index = 0) Then
                 Return
             End If
 
@@ -365,7 +365,7 @@ Partial Public Class ByomeiKunEx_Main
                 Me.ListViewDiseaseResult.ListViewItemSorter = New ListViewItemComparer(e.Column, m_Convert)
             End If
         Else
-            If (hw.Index = 6) Then
+            If (clickedColumn.Index = 6) Then
                 Return
             End If
 

@@ -351,8 +351,8 @@ Partial Public Class ByomeiKunEx_Main
 
         ' g_strResultForeColor must be "R,G,B" with each part from 0 to 255, e.g. "255,0,0". A
         ' missing part or a value outside Byte range throws here.
-        Dim str() As String = g_strResultForeColor.Split(",")
-        TSSLSearchInfo.ForeColor = System.Drawing.Color.FromArgb(CType(str(0), Byte), CType(str(1), Byte), CType(str(2), Byte))
+        Dim colorParts() As String = g_strResultForeColor.Split(",")
+        TSSLSearchInfo.ForeColor = System.Drawing.Color.FromArgb(CType(colorParts(0), Byte), CType(colorParts(1), Byte), CType(colorParts(2), Byte))
 
         TSSLSearchInfo.Visible = True
 

@@ -56,13 +56,13 @@ Public Class disPackDPCLink
     End Sub
 
     Private Function IsExistFile(apppath As String) As Boolean
-        Dim fso As Boolean = True
+        Dim exists As Boolean = True
 
         If System.IO.File.Exists(apppath) = False Then
-            fso = False
+            exists = False
         End If
 
-        Return fso
+        Return exists
     End Function
 
     Private Function FindFiles() As List(Of String)

@@ -50,7 +50,7 @@ Public Class SelectICD
 
         Dim i As Integer
 
-        Dim obj As System.Collections.ArrayList
+        Dim result As System.Collections.ArrayList
 
         Dim lvwitem As ListViewItem
 
@@ -68,14 +68,14 @@ Public Class SelectICD
 
         End If
 
-        obj = New System.Collections.ArrayList
+        result = New System.Collections.ArrayList
 
         Try
 
             ' 手動でICD10に変換する(複数候補) データ取得処理呼び出し
-            lngRtn = g_DBLib.GetCandidatePluralICD(kanriCode, obj)
+            lngRtn = g_DBLib.GetCandidatePluralICD(kanriCode, result)
 
-        Catch Exception As Exception
+        Catch ex As Exception
             Me.Cursor = Cursors.Arrow
             MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number, MsgBoxStyle.Critical, m_msgbox_title)
             ' Exits with the 0 set at the top, so Load leaves g_DiaFlg unchanged after this
@@ -93,12 +93,12 @@ Public Class SelectICD
 
         End If
 
-        If obj.Count = 0 Then
+        If result.Count = 0 Then
             GetCandidatepluralICD = 0
             Exit Function
         End If
         ' Only the first element is read, and it must hold the whole candidate array.
-        StructCandidate = CType(obj(0), StructCandidatePluralICD())
+        StructCandidate = CType(result(0), StructCandidatePluralICD())
 
         If StructCandidate Is Nothing OrElse StructCandidate.Length = 0 Then
             GetCandidatepluralICD = 0
