@@ -367,19 +367,16 @@ Partial Public Class ByomeiKunEx_Main
         Dim Index As Integer
 
         Dim lvl As ListViewItem
-        Dim intItemIndex As Integer
-        lvl = New ListViewItem
 
         ' OwnerDraw is on only while the rows are added and is turned off again after the loop, so
         ' these two settings have to stay paired.
         ListViewDiseaseResult.OwnerDraw = True
         For Index = 0 To g_SearchDiseaseResult.Length - 1
 
-            intItemIndex = Index
             lvl = ListViewDiseaseResult.Items.Add("")
             ' Name carries the row's index into g_SearchDiseaseResult as text, e.g. "12",
             ' independent of the display order after sorting.
-            ListViewDiseaseResult.Items(intItemIndex).Name = Index
+            ListViewDiseaseResult.Items(Index).Name = Index
 
             lvl.SubItems.Add(g_SearchDiseaseResult(Index).nameofdiseasenotation)
             lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10)
@@ -403,15 +400,12 @@ Partial Public Class ByomeiKunEx_Main
         Dim Index As Integer
 
         Dim lvl As ListViewItem
-        Dim intItemIndex As Integer
-        lvl = New ListViewItem
 
         ListViewDiseaseResult.OwnerDraw = True
         For Index = 0 To g_SearchDiseaseResult.Length - 1
 
-            intItemIndex = Index
             lvl = ListViewDiseaseResult.Items.Add(String.Empty)
-            ListViewDiseaseResult.Items(intItemIndex).Name = Index
+            ListViewDiseaseResult.Items(Index).Name = Index
 
             lvl.SubItems.Add(g_SearchDiseaseResult(Index).nameofdiseasenotation)
             lvl.SubItems.Add(g_SearchDiseaseResult(Index).icd10)

@@ -723,17 +723,14 @@ Partial Public Class ByomeiKunEx_Main
     ''' instead of launched.
     ''' </summary>
     Private Function RunAtApplication() As Short
-        Dim strAppName As String
-
         ' A missing or blank application path shows APP100061 and launches nothing.
         If Dir(g_ExeFile) = "" OrElse g_ExeFile.Trim() = "" Then
             Call ShowMessage("APP100061")
         Else
-            strAppName = g_ExeFile
             '現在選択している候補の_選択候補情報を取得
             If Trim(TextBoxICDDetailICD10.Text) <> "" Then
                 ' The trimmed ICD-10 code is passed as the only argument.
-                Call shellExecute(0, "open", strAppName, Trim(TextBoxICDDetailICD10.Text), "", 1)
+                Call shellExecute(0, "open", g_ExeFile, Trim(TextBoxICDDetailICD10.Text), "", 1)
             End If
         End If
     End Function

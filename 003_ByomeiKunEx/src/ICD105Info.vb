@@ -8,9 +8,6 @@ Public Class ICD105Info
         Try
             Me.Cursor = Cursors.WaitCursor
 
-            ' 補助細分類表示用文字列配列
-            Dim hyoujiStrings As New ArrayList()
-
             Dim ret As Integer
             Dim value As New System.Text.StringBuilder
             ' A failed fetch only resets the cursor and returns. The window stays open and empty,

@@ -125,10 +125,6 @@ Public Class SelectICD
 
     Private Sub ListView1_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles ListView1.ColumnClick
 
-        Dim col As ColumnHeader
-
-        col = ListView1.Columns(e.Column)
-
         ' Clicking the same column flips the flag, while a new column always starts with True.
         ' Assigning ListViewItemSorter sorts at once.
         If e.Column = m_CurrentColumn Then
