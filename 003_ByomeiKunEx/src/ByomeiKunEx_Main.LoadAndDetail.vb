@@ -59,7 +59,7 @@ Partial Public Class ByomeiKunEx_Main
             m_Convert = False
 
             '初期処理
-            If Initialize() = -1 Then
+            If Initialize() = RETERR Then
                 ' If Initialize returns -1, the still hidden form is closed and Load stops. No
                 ' later setup step runs.
                 Me.TopMost = False
@@ -181,13 +181,13 @@ Partial Public Class ByomeiKunEx_Main
         Dim intRet As Integer
         Dim version As New System.Text.StringBuilder
 
-        Initialize = -1
+        Initialize = RETERR
 
         '表示種別の初期値はICD10-2013
         m_ViewType = ViewType.ICD10_2013
 
         '設定ファイルの読み込み
-        If ReadBaseINF(System.IO.Path.Combine(My.Application.Info.DirectoryPath, INIFILE)) = -1 Then
+        If ReadBaseINF(System.IO.Path.Combine(My.Application.Info.DirectoryPath, INIFILE)) = RETERR Then
             ByomeiKunEX_Splash.TopMost = False
             ByomeiKunEX_Splash.Visible = False
             ShowMessage("APP100001")
@@ -225,7 +225,7 @@ Partial Public Class ByomeiKunEx_Main
         ButtonCutKeywordSearch.Enabled = False
         LBReplacedInfo.ForeColor = GetColor(g_strReplaceForeColor)
 
-        Initialize = 0
+        Initialize = RETOK
     End Function
 
     ''' <summary>
@@ -452,16 +452,16 @@ Partial Public Class ByomeiKunEx_Main
                         ' steps after it.
                         If Not String.IsNullOrEmpty(stdkey) Then
 
-                            If GetCompundData(stdkey) = -1 Then
+                            If GetCompundData(stdkey) = RETERR Then
                                 Exit Sub
                             End If
                         End If
 
                         '病名Index検索
-                        If GetDiseaseIndexTerm(stdkey, ISearchType) = -1 Then
+                        If GetDiseaseIndexTerm(stdkey, ISearchType) = RETERR Then
                             Exit Sub
                         End If
-                        If GetSubstituteCandidate(SubstituteName) = -1 Then
+                        If GetSubstituteCandidate(SubstituteName) = RETERR Then
                             Exit Sub
                         End If
                         ' Mode 1 means the key comes from the disease result list, and the item
@@ -542,17 +542,17 @@ Partial Public Class ByomeiKunEx_Main
 
                     ISearchType = 1
                     If Not String.IsNullOrEmpty(stdkey) Then
-                        If GetCompundData(stdkey) = -1 Then
+                        If GetCompundData(stdkey) = RETERR Then
                             Exit Sub
                         End If
                     End If
 
                     '病名Index検索
-                    If GetDiseaseIndexTerm(stdkey, ISearchType) = -1 Then
+                    If GetDiseaseIndexTerm(stdkey, ISearchType) = RETERR Then
                         Exit Sub
                     End If
                     'ICD10詳細情報の検索
-                    If GetSubstituteCandidate(SubstituteName) = -1 Then
+                    If GetSubstituteCandidate(SubstituteName) = RETERR Then
                         Exit Sub
                     End If
                     GetICD10Detail(1, CInt(ListViewDiseaseResult.Items(selectIndex).Name))
@@ -759,7 +759,7 @@ Partial Public Class ByomeiKunEx_Main
         Dim result As New ArrayList
         Dim lvl As ListViewItem
 
-        GetCompundData = 0
+        GetCompundData = RETOK
         ListViewComposition.Items.Clear()
         ListViewComposition.ListViewItemSorter = Nothing
         m_CurrentColumnCompund = -1
@@ -775,7 +775,7 @@ Partial Public Class ByomeiKunEx_Main
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
             MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number, MsgBoxStyle.Critical, m_msgbox_title)
-            GetCompundData = -1
+            GetCompundData = RETERR
             Exit Function
         End Try
 
@@ -785,7 +785,7 @@ Partial Public Class ByomeiKunEx_Main
         End If
         If intRet <> 0 Then
             ShowMessage(CStr(intRet))
-            GetCompundData = -1
+            GetCompundData = RETERR
             Exit Function
         End If
 
@@ -814,7 +814,7 @@ Partial Public Class ByomeiKunEx_Main
         Dim strKanaKb As String
         Dim lvl As ListViewItem
 
-        GetDiseaseIndexTerm = 0
+        GetDiseaseIndexTerm = RETOK
         ListViewDiseaseIndex.Items.Clear()
 
         '類義語・カナ読み語の切替で取得し直すため保持する
@@ -823,7 +823,7 @@ Partial Public Class ByomeiKunEx_Main
 
         If searchType <> 1 And searchType <> 2 Then
             ShowMessage("APP100021")
-            GetDiseaseIndexTerm = -1
+            GetDiseaseIndexTerm = RETERR
             Exit Function
         End If
 
@@ -849,7 +849,7 @@ Partial Public Class ByomeiKunEx_Main
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
             MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number, MsgBoxStyle.Critical, m_msgbox_title)
-            GetDiseaseIndexTerm = -1
+            GetDiseaseIndexTerm = RETERR
             Exit Function
         End Try
 
@@ -859,7 +859,7 @@ Partial Public Class ByomeiKunEx_Main
         End If
         If intRet <> 0 Then
             ShowMessage(CStr(intRet))
-            GetDiseaseIndexTerm = -1
+            GetDiseaseIndexTerm = RETERR
             Exit Function
         End If
 
@@ -882,7 +882,7 @@ Partial Public Class ByomeiKunEx_Main
         Dim result As New ArrayList
         Dim lvl As ListViewItem
 
-        GetSubstituteCandidate = 0
+        GetSubstituteCandidate = RETOK
         ListViewReplaced.Items.Clear()
         ListViewReplaced.Groups.Clear()
         ListViewReplaced.ListViewItemSorter = Nothing
@@ -900,7 +900,7 @@ Partial Public Class ByomeiKunEx_Main
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
             MsgBox("致命的なエラーが発生しました" & vbCrLf & Err.Number, MsgBoxStyle.Critical, m_msgbox_title)
-            GetSubstituteCandidate = -1
+            GetSubstituteCandidate = RETERR
             Exit Function
         End Try
 
@@ -910,7 +910,7 @@ Partial Public Class ByomeiKunEx_Main
         End If
         If intRet <> 0 Then
             ShowMessage(CStr(intRet))
-            GetSubstituteCandidate = -1
+            GetSubstituteCandidate = RETERR
             Exit Function
         End If
 
@@ -989,7 +989,7 @@ Partial Public Class ByomeiKunEx_Main
                                   icd10_2013DetailClassificationTextBox, TextBoxICDDetailExchangeCode, _
                                   TextBoxICDDetailDiseaseCode, TextBoxICDDetailID}
 
-        GetICD10Detail = 0
+        GetICD10Detail = RETOK
         For Each box As TextBox In boxes
             box.Text = ""
         Next
@@ -1041,7 +1041,7 @@ Partial Public Class ByomeiKunEx_Main
             End If
         Else
             ShowMessage("APP100031")
-            GetICD10Detail = -1
+            GetICD10Detail = RETERR
             Exit Function
         End If
 

@@ -15,7 +15,7 @@ Partial Public Class ByomeiKunEx_Main
         Dim overFlg As Boolean  '件数オーバーフラグ
         Dim intRet As Integer   '検索処理の戻り値
         ' Every error exit leaves -1. Only the no-hit exits and a completed search set 0.
-        Search = -1
+        Search = RETERR
 
         InitDetailArea()    ' 修飾語一覧表クリア
 
@@ -122,13 +122,13 @@ Partial Public Class ByomeiKunEx_Main
                 ' the cut-keyword button and show APP100152. A single word gets APP100151 instead.
                 If StrConv(searchKeyword, VbStrConv.Narrow, 0).Split(" ").Length > 1 Then
 
-                    Search = 0
+                    Search = RETOK
                     Me.Cursor = Cursors.Arrow
                     TSSLSearchInfo.Text = My.Settings("APP100152").ToString
                     ButtonCutKeywordSearch.Enabled = True
 
                 Else
-                    Search = 0
+                    Search = RETOK
                     Me.Cursor = Cursors.Arrow
                     TSSLSearchInfo.Text = My.Settings("APP100151").ToString
 
@@ -186,13 +186,13 @@ Partial Public Class ByomeiKunEx_Main
 
                 If StrConv(searchKeyword, VbStrConv.Narrow, 0).Split(" ").Length > 1 Then
 
-                    Search = 0
+                    Search = RETOK
                     Me.Cursor = Cursors.Arrow
                     TSSLSearchInfo.Text = My.Settings("APP100152").ToString
                     ButtonCutKeywordSearch.Enabled = True
 
                 Else
-                    Search = 0
+                    Search = RETOK
                     Me.Cursor = Cursors.Arrow
                     TSSLSearchInfo.Text = My.Settings("APP100151").ToString
 
@@ -238,7 +238,7 @@ Partial Public Class ByomeiKunEx_Main
             End If
 
             If intRet = 100041 Then
-                Search = 0
+                Search = RETOK
                 Me.Cursor = Cursors.Arrow
                 TSSLSearchInfo.Text = My.Settings("APP100151").ToString
                 Exit Function
@@ -268,7 +268,7 @@ Partial Public Class ByomeiKunEx_Main
             End If
             ' Both 100161 and 100171 are treated as no hit rather than as an error.
             If intRet = 100161 Or intRet = 100171 Then
-                Search = 0
+                Search = RETOK
                 Me.Cursor = Cursors.Arrow
                 TSSLSearchInfo.Text = My.Settings("APP100151").ToString
                 Exit Function
@@ -297,7 +297,7 @@ Partial Public Class ByomeiKunEx_Main
             End If
 
             If intRet = 100041 Then
-                Search = 0
+                Search = RETOK
                 Me.Cursor = Cursors.Arrow
                 TSSLSearchInfo.Text = My.Settings("APP100151").ToString
                 Exit Function
@@ -358,7 +358,7 @@ Partial Public Class ByomeiKunEx_Main
 
         Me.Cursor = Cursors.Arrow
 
-        Search = 0
+        Search = RETOK
 
     End Function
 

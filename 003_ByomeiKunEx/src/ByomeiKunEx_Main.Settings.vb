@@ -14,7 +14,7 @@ Partial Public Class ByomeiKunEx_Main
     Private Function ReadBaseINF(ByVal fileName As String) As Short
         Dim allData As StreamReader = Nothing
         Try
-            ReadBaseINF = -1
+            ReadBaseINF = RETERR
             ' FileShare.Read lets other programs read the settings file while it is open here.
             Dim fr As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
             ' Encoding.Default is the system ANSI code page, so the file must be saved in that
@@ -91,7 +91,7 @@ Partial Public Class ByomeiKunEx_Main
                 g_strSearchSameKb = g_iniF("傷病名検索時同義語区分").ToString()
                 ' A -1 result from checkValue rejects the whole file. The same rule applies to
                 ' each classification key below.
-                If checkValue(g_strSearchSameKb) = -1 Then
+                If checkValue(g_strSearchSameKb) = RETERR Then
                     Exit Function
                 End If
 
@@ -101,7 +101,7 @@ Partial Public Class ByomeiKunEx_Main
             '傷病名検索時採択区分
             If g_iniF.ContainsKey("傷病名検索時採択区分") = True Then
                 g_strSearchSatakuKb = g_iniF("傷病名検索時採択区分").ToString()
-                If checkValue(g_strSearchSatakuKb) = -1 Then
+                If checkValue(g_strSearchSatakuKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -110,7 +110,7 @@ Partial Public Class ByomeiKunEx_Main
             '代替候補同義語区分
             If g_iniF.ContainsKey("代替候補同義語区分") = True Then
                 g_strDataSameKb = g_iniF("代替候補同義語区分").ToString()
-                If checkValue(g_strDataSameKb) = -1 Then
+                If checkValue(g_strDataSameKb) = RETERR Then
                     Exit Function
                 End If
 
@@ -120,7 +120,7 @@ Partial Public Class ByomeiKunEx_Main
             '代替候補採択区分
             If g_iniF.ContainsKey("代替候補採択区分") = True Then
                 g_strDataSatakuKb = g_iniF("代替候補採択区分").ToString()
-                If checkValue(g_strDataSatakuKb) = -1 Then
+                If checkValue(g_strDataSatakuKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -129,7 +129,7 @@ Partial Public Class ByomeiKunEx_Main
             '索引用語同義語区分デフォルト
             If g_iniF.ContainsKey("索引用語同義語区分デフォルト") = True Then
                 g_strSakuinDefSameKb = g_iniF("索引用語同義語区分デフォルト").ToString()
-                If checkValue(g_strSakuinDefSameKb) = -1 Then
+                If checkValue(g_strSakuinDefSameKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -138,7 +138,7 @@ Partial Public Class ByomeiKunEx_Main
             '索引用語カナ漢字区分デフォルト
             If g_iniF.ContainsKey("索引用語カナ漢字区分デフォルト") = True Then
                 g_strSakuinDefKanaKb = g_iniF("索引用語カナ漢字区分デフォルト").ToString()
-                If checkValue(g_strSakuinDefKanaKb) = -1 Then
+                If checkValue(g_strSakuinDefKanaKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -147,7 +147,7 @@ Partial Public Class ByomeiKunEx_Main
             '索引用語同義語区分
             If g_iniF.ContainsKey("索引用語同義語区分") = True Then
                 g_strSakuinSameKb = g_iniF("索引用語同義語区分").ToString()
-                If checkValue(g_strSakuinSameKb) = -1 Then
+                If checkValue(g_strSakuinSameKb) = RETERR Then
                     Exit Function
                 End If
 
@@ -157,7 +157,7 @@ Partial Public Class ByomeiKunEx_Main
             '索引用語カナ漢字区分
             If g_iniF.ContainsKey("索引用語カナ漢字区分") = True Then
                 g_strSakuinKanaKb = g_iniF("索引用語カナ漢字区分").ToString()
-                If checkValue(g_strSakuinKanaKb) = -1 Then
+                If checkValue(g_strSakuinKanaKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -166,7 +166,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10見出し同義語区分
             If g_iniF.ContainsKey("ICD10見出し同義語区分") = True Then
                 g_strICSameDKb = g_iniF("ICD10見出し同義語区分").ToString()
-                If checkValue(g_strICSameDKb) = -1 Then
+                If checkValue(g_strICSameDKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -175,7 +175,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10見出し採択区分
             If g_iniF.ContainsKey("ICD10見出し採択区分") = True Then
                 g_strICSatakuDKb = g_iniF("ICD10見出し採択区分").ToString()
-                If checkValue(g_strICSatakuDKb) = -1 Then
+                If checkValue(g_strICSatakuDKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -207,7 +207,7 @@ Partial Public Class ByomeiKunEx_Main
             '検索結果ラベルForeColor
             If g_iniF.ContainsKey("検索結果ラベルForeColor") = True Then
                 g_strResultForeColor = g_iniF("検索結果ラベルForeColor").ToString()
-                If ColorCheck(g_strResultForeColor) = -1 Then
+                If ColorCheck(g_strResultForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -217,7 +217,7 @@ Partial Public Class ByomeiKunEx_Main
             '索引用語説明ラベルForeColor
             If g_iniF.ContainsKey("索引用語説明ラベルForeColor") = True Then
                 g_strIndexForeColor = g_iniF("索引用語説明ラベルForeColor").ToString()
-                If ColorCheck(g_strIndexForeColor) = -1 Then
+                If ColorCheck(g_strIndexForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -227,7 +227,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報ForeColor
             If g_iniF.ContainsKey("ICD10情報ForeColor") = True Then
                 g_strICD10ForeColor = g_iniF("ICD10情報ForeColor").ToString()
-                If ColorCheck(g_strICD10ForeColor) = -1 Then
+                If ColorCheck(g_strICD10ForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -236,7 +236,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報BackColor
             If g_iniF.ContainsKey("ICD10情報BackColor") = True Then
                 g_strICD10BackColor = g_iniF("ICD10情報BackColor").ToString()
-                If ColorCheck(g_strICD10BackColor) = -1 Then
+                If ColorCheck(g_strICD10BackColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -246,7 +246,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報代替ForeColor(代替候補からの選択時)
             If g_iniF.ContainsKey("ICD10情報代替ForeColor(代替候補からの選択時)") = True Then
                 g_strICD10InfoForeColor = g_iniF("ICD10情報代替ForeColor(代替候補からの選択時)").ToString()
-                If ColorCheck(g_strICD10InfoForeColor) = -1 Then
+                If ColorCheck(g_strICD10InfoForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -255,7 +255,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報代替BackColor(代替候補からの選択時)
             If g_iniF.ContainsKey("ICD10情報代替BackColor(代替候補からの選択時)") = True Then
                 g_strICD10InfoBackColor = g_iniF("ICD10情報代替BackColor(代替候補からの選択時)").ToString()
-                If ColorCheck(g_strICD10InfoBackColor) = -1 Then
+                If ColorCheck(g_strICD10InfoBackColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -265,7 +265,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報説明ラベル代替ForeColor(代替候補時)
             If g_iniF.ContainsKey("ICD10情報説明ラベル代替ForeColor(代替候補時)") = True Then
                 g_strICD10LblForeColor = g_iniF("ICD10情報説明ラベル代替ForeColor(代替候補時)").ToString()
-                If ColorCheck(g_strICD10LblForeColor) = -1 Then
+                If ColorCheck(g_strICD10LblForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -275,7 +275,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報説明ラベル代替BackColor(代替候補時)
             If g_iniF.ContainsKey("ICD10情報説明ラベル代替BackColor(代替候補時)") = True Then
                 g_strICD10LblBackColor = g_iniF("ICD10情報説明ラベル代替BackColor(代替候補時)").ToString()
-                If ColorCheck(g_strICD10LblBackColor) = -1 Then
+                If ColorCheck(g_strICD10LblBackColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -285,7 +285,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報説明ラベル条件ForeColor(条件選択時)
             If g_iniF.ContainsKey("ICD10情報説明ラベル条件ForeColor(条件選択時)") = True Then
                 g_strICD10LblJoukenForeColor = g_iniF("ICD10情報説明ラベル条件ForeColor(条件選択時)").ToString()
-                If ColorCheck(g_strICD10LblJoukenForeColor) = -1 Then
+                If ColorCheck(g_strICD10LblJoukenForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -295,7 +295,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報説明ラベル条件BackColor(条件選択時)
             If g_iniF.ContainsKey("ICD10情報説明ラベル条件BackColor(条件選択時)") = True Then
                 g_strICD10LblJoukenBackColor = g_iniF("ICD10情報説明ラベル条件BackColor(条件選択時)").ToString()
-                If ColorCheck(g_strICD10LblJoukenBackColor) = -1 Then
+                If ColorCheck(g_strICD10LblJoukenBackColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -305,7 +305,7 @@ Partial Public Class ByomeiKunEx_Main
             '代替候補説明ラベルForeColor
             If g_iniF.ContainsKey("代替候補説明ラベルForeColor") = True Then
                 g_strReplaceForeColor = g_iniF("代替候補説明ラベルForeColor").ToString()
-                If ColorCheck(g_strReplaceForeColor) = -1 Then
+                If ColorCheck(g_strReplaceForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -315,7 +315,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報条件選択ForeColor
             If g_iniF.ContainsKey("ICD10情報条件選択ボタンForeColor") = True Then
                 g_strICD10BtnForeColor = g_iniF("ICD10情報条件選択ボタンForeColor").ToString()
-                If ColorCheck(g_strICD10BtnForeColor) = -1 Then
+                If ColorCheck(g_strICD10BtnForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -325,7 +325,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報条件選択BackColor
             If g_iniF.ContainsKey("ICD10情報条件選択ボタンBackColor") = True Then
                 g_strICD10BtnBackColor = g_iniF("ICD10情報条件選択ボタンBackColor").ToString()
-                If ColorCheck(g_strICD10BtnBackColor) = -1 Then
+                If ColorCheck(g_strICD10BtnBackColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -336,7 +336,7 @@ Partial Public Class ByomeiKunEx_Main
             If g_iniF.ContainsKey("傷病名検索結果Grid") = True Then
                 ' The value is checked before CInt, so a bad grid value fails through the -1
                 ' result rather than through an exception.
-                If IntegerCheck(g_iniF("傷病名検索結果Grid").ToString()) = -1 Then
+                If IntegerCheck(g_iniF("傷病名検索結果Grid").ToString()) = RETERR Then
                     Exit Function
                 End If
                 g_intDeseaseNameGrid = CInt(g_iniF("傷病名検索結果Grid").ToString())
@@ -346,7 +346,7 @@ Partial Public Class ByomeiKunEx_Main
 
             '索引用語一覧Grid
             If g_iniF.ContainsKey("索引用語一覧Grid") = True Then
-                If IntegerCheck(g_iniF("索引用語一覧Grid").ToString()) = -1 Then
+                If IntegerCheck(g_iniF("索引用語一覧Grid").ToString()) = RETERR Then
                     Exit Function
                 End If
                 g_intDeseaseIndexGrid = CInt(g_iniF("索引用語一覧Grid").ToString())
@@ -356,7 +356,7 @@ Partial Public Class ByomeiKunEx_Main
 
             '代替候補一覧Grid
             If g_iniF.ContainsKey("代替候補一覧Grid") = True Then
-                If IntegerCheck(g_iniF("代替候補一覧Grid").ToString()) = -1 Then
+                If IntegerCheck(g_iniF("代替候補一覧Grid").ToString()) = RETERR Then
                     Exit Function
                 End If
                 g_intReplaceGrid = CInt(g_iniF("代替候補一覧Grid").ToString())
@@ -367,7 +367,7 @@ Partial Public Class ByomeiKunEx_Main
 
             '合成候補一覧Grid
             If g_iniF.ContainsKey("合成候補一覧Grid") = True Then
-                If IntegerCheck(g_iniF("合成候補一覧Grid").ToString()) = -1 Then
+                If IntegerCheck(g_iniF("合成候補一覧Grid").ToString()) = RETERR Then
                     Exit Function
                 End If
                 g_intUnionListGrid = CInt(g_iniF("合成候補一覧Grid").ToString())
@@ -377,7 +377,7 @@ Partial Public Class ByomeiKunEx_Main
 
             'ICD10条件選択Grid
             If g_iniF.ContainsKey("ICD条件選択Grid") = True Then
-                If IntegerCheck(g_iniF("ICD条件選択Grid").ToString()) = -1 Then
+                If IntegerCheck(g_iniF("ICD条件選択Grid").ToString()) = RETERR Then
                     Exit Function
                 End If
                 g_intICDSelectGrid = CInt(g_iniF("ICD条件選択Grid").ToString())
@@ -387,7 +387,7 @@ Partial Public Class ByomeiKunEx_Main
 
             'ICD10見出し選択Grid
             If g_iniF.ContainsKey("ICD10見出し一覧Grid") = True Then
-                If IntegerCheck(g_iniF("ICD10見出し一覧Grid").ToString()) = -1 Then
+                If IntegerCheck(g_iniF("ICD10見出し一覧Grid").ToString()) = RETERR Then
                     Exit Function
                 End If
                 g_intICD10ListGrid = CInt(g_iniF("ICD10見出し一覧Grid").ToString())
@@ -398,7 +398,7 @@ Partial Public Class ByomeiKunEx_Main
             '奇数行BackColor
             If g_iniF.ContainsKey("奇数行BackColor") = True Then
                 Dim colorParam As String = g_iniF("奇数行BackColor").ToString()
-                If ColorCheck(colorParam) = -1 Then
+                If ColorCheck(colorParam) = RETERR Then
                     Exit Function
                 End If
                 ' The color is kept as its comma-separated parts. Example: "255,240,240" becomes
@@ -410,7 +410,7 @@ Partial Public Class ByomeiKunEx_Main
             '偶数行BackColor
             If g_iniF.ContainsKey("偶数行BackColor") = True Then
                 Dim colorParam As String = g_iniF("偶数行BackColor").ToString()
-                If ColorCheck(colorParam) = -1 Then
+                If ColorCheck(colorParam) = RETERR Then
                     Exit Function
                 End If
                 g_strListViewItemBackColor02 = colorParam.Split(","c)
@@ -510,7 +510,7 @@ Partial Public Class ByomeiKunEx_Main
             '修飾語検索時同義語区分
             If g_iniF.ContainsKey("修飾語検索時同義語区分") = True Then
                 g_strModifierSameKb = g_iniF("修飾語検索時同義語区分").ToString()
-                If checkValue(g_strModifierSameKb) = -1 Then
+                If checkValue(g_strModifierSameKb) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -525,7 +525,7 @@ Partial Public Class ByomeiKunEx_Main
                 If colorParam = "" Then
                     colorParam = "255,255,255"
                 End If
-                If ColorCheck(colorParam) = -1 Then
+                If ColorCheck(colorParam) = RETERR Then
                     Exit Function
                 End If
                 g_strListViewItemBackColor03 = colorParam.Split(","c)
@@ -536,7 +536,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報合成ForeColor
             If g_iniF.ContainsKey("ICD10情報合成ForeColor") = True Then
                 g_strCompundInfoForeColor = g_iniF("ICD10情報合成ForeColor").ToString()
-                If ColorCheck(g_strCompundInfoForeColor) = -1 Then
+                If ColorCheck(g_strCompundInfoForeColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -546,7 +546,7 @@ Partial Public Class ByomeiKunEx_Main
             'ICD10情報合成BackColor
             If g_iniF.ContainsKey("ICD10情報合成BackColor") = True Then
                 g_strCompundInfoBackColor = g_iniF("ICD10情報合成BackColor").ToString()
-                If ColorCheck(g_strCompundInfoBackColor) = -1 Then
+                If ColorCheck(g_strCompundInfoBackColor) = RETERR Then
                     Exit Function
                 End If
             Else
@@ -658,12 +658,12 @@ Partial Public Class ByomeiKunEx_Main
             ' return -1.
             Call InitializeListViewColumnOfSearchResult(DiseaseSearchType.StdDisease)
             ' 0 is the only success value.
-            ReadBaseINF = 0
+            ReadBaseINF = RETOK
         Catch ex As Exception
             ' Any exception, such as a missing file or a failed CInt, gives the same -1 as a
             ' missing key. The reader, and with it the file, is closed.
             If allData IsNot Nothing Then allData.Close()
-            ReadBaseINF = -1
+            ReadBaseINF = RETERR
         End Try
     End Function
 
@@ -674,16 +674,16 @@ Partial Public Class ByomeiKunEx_Main
     Private Function checkValue(ByVal value As String) As Short
         Dim data() As String = value.Split(","c)
 
-        checkValue = -1
+        checkValue = RETERR
         If data.Length > 3 Then
             Exit Function
         End If
         For Each item As String In data
-            If IntegerCheck(item) = -1 Then
+            If IntegerCheck(item) = RETERR Then
                 Exit Function
             End If
         Next
-        checkValue = 0
+        checkValue = RETOK
     End Function
 
     ''' <summary>
@@ -693,16 +693,16 @@ Partial Public Class ByomeiKunEx_Main
     Private Function ColorCheck(ByVal value As String) As Short
         Dim data() As String = value.Split(","c)
 
-        ColorCheck = -1
+        ColorCheck = RETERR
         If data.Length <> 3 Then
             Exit Function
         End If
         For Each item As String In data
-            If IntegerCheck(item) = -1 OrElse item.Length > 3 OrElse CInt(item) > 255 Then
+            If IntegerCheck(item) = RETERR OrElse item.Length > 3 OrElse CInt(item) > 255 Then
                 Exit Function
             End If
         Next
-        ColorCheck = 0
+        ColorCheck = RETOK
     End Function
 
     ''' <summary>
@@ -710,11 +710,11 @@ Partial Public Class ByomeiKunEx_Main
     ''' </summary>
     ''' <returns>0:正常／-1:異常</returns>
     Private Function IntegerCheck(ByVal value As String) As Short
-        IntegerCheck = -1
+        IntegerCheck = RETERR
         If Not System.Text.RegularExpressions.Regex.IsMatch(value, "^[0-9]+$") Then
             Exit Function
         End If
-        IntegerCheck = 0
+        IntegerCheck = RETOK
     End Function
 
     ''' <summary>
