@@ -140,7 +140,7 @@ Public Class EntryListICD10
       Me.Cursor = Cursors.WaitCursor
 
       ' g_DiaFlg False tells the caller that nothing was selected.
-      If GetICDEntryChapter() = -1 Then
+      If GetICDEntryChapter() = RETERR Then
         g_DiaFlg = False
         Me.Cursor = Cursors.Arrow
         Exit Sub
@@ -201,7 +201,7 @@ Public Class EntryListICD10
         ' On a DropDownList combo, assigning Text selects the item with that text. Later handlers
         ' read SelectedIndex from these selections.
         ComboChapter.Text = m_Chapter
-        If GetICDEntryMacrotaxonomy(m_Chaptercd, m_Load) <> 0 Then
+        If GetICDEntryMacrotaxonomy(m_Chaptercd, m_Load) <> RETOK Then
           g_DiaFlg = False
           Me.Cursor = Cursors.Arrow
           Close()
@@ -209,7 +209,7 @@ Public Class EntryListICD10
         End If
 
         ComboBox1.Text = m_BigKb
-        If GetICDEntrySubdivisions(m_Chaptercd, m_BigKbcdF, m_BigKbcdT, m_Load) <> 0 Then
+        If GetICDEntrySubdivisions(m_Chaptercd, m_BigKbcdF, m_BigKbcdT, m_Load) <> RETOK Then
           g_DiaFlg = False
           Me.Cursor = Cursors.Arrow
           Close()
@@ -217,7 +217,7 @@ Public Class EntryListICD10
         End If
 
         ComboBox2.Text = m_LitKb
-        If GetICDEntryName(m_Chaptercd, m_BigKbcdF, m_BigKbcdT, g_strICD10) <> 0 Then
+        If GetICDEntryName(m_Chaptercd, m_BigKbcdF, m_BigKbcdT, g_strICD10) <> RETOK Then
           g_DiaFlg = False
           Me.Cursor = Cursors.Arrow
           Close()
@@ -260,7 +260,7 @@ Public Class EntryListICD10
     Dim intRet As Integer
 
     Try
-      GetICDEntryChapter = 0
+      GetICDEntryChapter = RETOK
       Dim arrResult As New ArrayList
       Dim i As Integer
 
@@ -273,19 +273,19 @@ Public Class EntryListICD10
       Catch ex As Exception
         Me.Cursor = Cursors.Arrow
         MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number), MsgBoxStyle.Critical, m_msgbox_title)
-        GetICDEntryChapter = -1
+        GetICDEntryChapter = RETERR
         Exit Function
       End Try
 
       If intRet <> 0 Then
         ShowMessage(CStr(intRet))
-        GetICDEntryChapter = -1
+        GetICDEntryChapter = RETERR
         Exit Function
       End If
 
       If arrResult.Count = 0 Then
         ShowMessage("APP800051")
-        GetICDEntryChapter = -1
+        GetICDEntryChapter = RETERR
         Exit Function
       End If
 
@@ -294,7 +294,7 @@ Public Class EntryListICD10
       g_ICDEntryChapter = CType(arrResult(0), StructICDEntry())
       If g_ICDEntryChapter Is Nothing OrElse g_ICDEntryChapter.Length = 0 Then
         ShowMessage("APP800051")
-        GetICDEntryChapter = -1
+        GetICDEntryChapter = RETERR
         Exit Function
       End If
 
@@ -303,12 +303,12 @@ Public Class EntryListICD10
         ComboChapter.Items.Add(g_ICDEntryChapter(i).chapter & " " & g_ICDEntryChapter(i).entryname)
       Next
 
-      GetICDEntryChapter = 0
+      GetICDEntryChapter = RETOK
 
     Catch ex As Exception
       Me.Cursor = Cursors.Arrow
       MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Critical, m_msgbox_title)
-      GetICDEntryChapter = -1
+      GetICDEntryChapter = RETERR
     End Try
   End Function
 #End Region
@@ -325,7 +325,7 @@ Public Class EntryListICD10
   '--------------------------------------------------------------------------------------------------------------
   Private Function GetICDEntryMacrotaxonomy(ByVal chapter As String, ByVal flg As Boolean) As Short
     Try
-      GetICDEntryMacrotaxonomy = 0
+      GetICDEntryMacrotaxonomy = RETOK
       ComboBox1.Items.Clear()
       m_StructB = Nothing
       ' g_ICDEntryDiseaseResult is shared scratch reused by all the Get functions, and each one
@@ -343,7 +343,7 @@ Public Class EntryListICD10
       ' A For loop that runs to the end without Exit For leaves i at the upper bound plus one, so
       ' i = Length means no chapter matched.
       If i = g_ICDEntryChapter.Length OrElse g_ICDEntryDiseaseResult Is Nothing OrElse g_ICDEntryDiseaseResult.Length = 0 Then
-        GetICDEntryMacrotaxonomy = -1
+        GetICDEntryMacrotaxonomy = RETERR
         Exit Function
       End If
 
@@ -358,12 +358,12 @@ Public Class EntryListICD10
         ComboBox1.SelectedIndex = 0
       End If
 
-      GetICDEntryMacrotaxonomy = 0
+      GetICDEntryMacrotaxonomy = RETOK
 
     Catch ex As Exception
       Me.Cursor = Cursors.Arrow
       MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Critical, m_msgbox_title)
-      GetICDEntryMacrotaxonomy = -1
+      GetICDEntryMacrotaxonomy = RETERR
     End Try
   End Function
 #End Region
@@ -382,7 +382,7 @@ Public Class EntryListICD10
     Dim intIndex As Integer
 
     Try
-      GetICDEntrySubdivisions = 0
+      GetICDEntrySubdivisions = RETOK
       ComboBox2.Items.Clear()
       g_ICDEntryDiseaseResult = Nothing
 
@@ -397,7 +397,7 @@ Public Class EntryListICD10
       Next
 
       If i = g_ICDEntryChapter.Length OrElse structB Is Nothing OrElse structB.Length = 0 Then
-        GetICDEntrySubdivisions = -1
+        GetICDEntrySubdivisions = RETERR
         Exit Function
       End If
 
@@ -410,7 +410,7 @@ Public Class EntryListICD10
       Next
 
       If i = structB.Length OrElse g_ICDEntryDiseaseResult Is Nothing OrElse g_ICDEntryDiseaseResult.Length = 0 Then
-        GetICDEntrySubdivisions = -1
+        GetICDEntrySubdivisions = RETERR
         Exit Function
       End If
 
@@ -433,12 +433,12 @@ Public Class EntryListICD10
         ComboBox2.SelectedIndex = 0
       End If
 
-      GetICDEntrySubdivisions = 0
+      GetICDEntrySubdivisions = RETOK
 
     Catch ex As Exception
       Me.Cursor = Cursors.Arrow
       MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Critical, m_msgbox_title)
-      GetICDEntrySubdivisions = -1
+      GetICDEntrySubdivisions = RETERR
     End Try
   End Function
 #End Region
@@ -458,7 +458,7 @@ Public Class EntryListICD10
     Dim intCount As Integer
 
     Try
-      GetICDEntryName = 0
+      GetICDEntryName = RETOK
       ListViewICDEntryList.Items.Clear()
       g_ICDEntryDiseaseResult = Nothing
 
@@ -481,7 +481,7 @@ Public Class EntryListICD10
       Next
 
       If i = g_ICDEntryChapter.Length OrElse structB Is Nothing OrElse structB.Length = 0 Then
-        GetICDEntryName = -1
+        GetICDEntryName = RETERR
         Exit Function
       End If
 
@@ -493,7 +493,7 @@ Public Class EntryListICD10
       Next
 
       If i = structB.Length OrElse g_ICDEntryDiseaseResult Is Nothing OrElse g_ICDEntryDiseaseResult.Length = 0 Then
-        GetICDEntryName = -1
+        GetICDEntryName = RETERR
         Exit Function
       End If
 
@@ -560,7 +560,7 @@ Public Class EntryListICD10
             Catch ex As Exception
               Me.Cursor = Cursors.Arrow
               MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number), MsgBoxStyle.Critical, m_msgbox_title)
-              GetICDEntryName = -1
+              GetICDEntryName = RETERR
               Exit Function
             End Try
 
@@ -568,7 +568,7 @@ Public Class EntryListICD10
             ' and an empty one produces a title row.
             If intRet <> 0 And Not (intRet = 100041) Then
               ShowMessage(CStr(intRet))
-              GetICDEntryName = -1
+              GetICDEntryName = RETERR
               Exit Function
             End If
 
@@ -613,7 +613,7 @@ Public Class EntryListICD10
           Catch ex As Exception
             Me.Cursor = Cursors.Arrow
             MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number), MsgBoxStyle.Critical, m_msgbox_title)
-            GetICDEntryName = -1
+            GetICDEntryName = RETERR
             Exit Function
           End Try
         End If
@@ -632,12 +632,12 @@ Public Class EntryListICD10
         End If
       End If
 
-      GetICDEntryName = 0
+      GetICDEntryName = RETOK
 
     Catch ex As Exception
       Me.Cursor = Cursors.Arrow
       MsgBox("致命的なエラーが発生しました" & vbCrLf & CStr(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Critical, m_msgbox_title)
-      GetICDEntryName = -1
+      GetICDEntryName = RETERR
     End Try
   End Function
 #End Region
@@ -658,7 +658,7 @@ Public Class EntryListICD10
       ' assignments in the Get functions fire the other combos' handlers while those combos are
       ' unfocused, so the handlers do not re-enter.
       If m_Load And ComboChapter.Focused Then
-        If GetICDEntryMacrotaxonomy(g_ICDEntryChapter(ComboChapter.SelectedIndex).chapter, m_Load) <> 0 Then
+        If GetICDEntryMacrotaxonomy(g_ICDEntryChapter(ComboChapter.SelectedIndex).chapter, m_Load) <> RETOK Then
           ComboBox1.Items.Clear()
           ComboBox2.Items.Clear()
           ListViewICDEntryList.Items.Clear()
@@ -669,7 +669,7 @@ Public Class EntryListICD10
         ' is True here. Without a selection the index would be -1.
         Dim strFrom As String = m_StructB(ComboBox1.SelectedIndex).from
         Dim strTo As String = m_StructB(ComboBox1.SelectedIndex).To
-        If GetICDEntrySubdivisions(g_ICDEntryChapter(ComboChapter.SelectedIndex).chapter, strFrom, strTo, m_Load) <> 0 Then
+        If GetICDEntrySubdivisions(g_ICDEntryChapter(ComboChapter.SelectedIndex).chapter, strFrom, strTo, m_Load) <> RETOK Then
           ComboBox2.Items.Clear()
           ListViewICDEntryList.Items.Clear()
           Exit Sub
@@ -700,7 +700,7 @@ Public Class EntryListICD10
       If m_Load And ComboBox1.Focused Then
         Dim strFrom As String = m_StructB(ComboBox1.SelectedIndex).from
         Dim strTo As String = m_StructB(ComboBox1.SelectedIndex).To
-        If GetICDEntrySubdivisions(g_ICDEntryChapter(ComboChapter.SelectedIndex).chapter, strFrom, strTo, m_Load) <> 0 Then
+        If GetICDEntrySubdivisions(g_ICDEntryChapter(ComboChapter.SelectedIndex).chapter, strFrom, strTo, m_Load) <> RETOK Then
           ComboBox2.Items.Clear()
           ListViewICDEntryList.Items.Clear()
           Exit Sub

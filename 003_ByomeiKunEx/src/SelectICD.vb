@@ -17,7 +17,7 @@ Public Class SelectICD
 
             ' -1 means GetCandidatepluralICD has already shown its message, so only the flag is
             ' cleared here.
-            If GetCandidatepluralICD(g_kanriCode) = -1 Then
+            If GetCandidatepluralICD(g_kanriCode) = RETERR Then
                 g_DiaFlg = False
 
                 Me.Cursor = Cursors.Arrow
@@ -56,13 +56,13 @@ Public Class SelectICD
 
         Const paramError As String = "APP100041"
 
-        GetCandidatepluralICD = 0
+        GetCandidatepluralICD = RETOK
 
         If kanriCode Is Nothing OrElse kanriCode = "" Then
 
             ShowMessage(paramError)
 
-            GetCandidatepluralICD = -1
+            GetCandidatepluralICD = RETERR
 
             Exit Function
 
@@ -87,21 +87,21 @@ Public Class SelectICD
         If lngRtn <> 0 Then
 
             ShowMessage(CStr(lngRtn))
-            GetCandidatepluralICD = -1
+            GetCandidatepluralICD = RETERR
 
             Exit Function
 
         End If
 
         If result.Count = 0 Then
-            GetCandidatepluralICD = 0
+            GetCandidatepluralICD = RETOK
             Exit Function
         End If
         ' Only the first element is read, and it must hold the whole candidate array.
         StructCandidate = CType(result(0), StructCandidatePluralICD())
 
         If StructCandidate Is Nothing OrElse StructCandidate.Length = 0 Then
-            GetCandidatepluralICD = 0
+            GetCandidatepluralICD = RETOK
             Exit Function
         End If
 
