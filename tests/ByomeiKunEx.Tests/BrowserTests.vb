@@ -15,7 +15,7 @@ Public Class BrowserTests
     End Function
 
     <Fact>
-    Public Sub Job01_StartLoadsMasterAndVersion_MissingIniShowsAPP100001()
+    Public Sub StartLoadsMasterAndVersion_MissingIniShowsAPP100001()
         Run(Sub(f)
                 Assert.True(f.Visible)
                 Assert.NotNull(g_DBLib)
@@ -45,7 +45,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job02_StdSearchCountsOverLimitAndNoHit()
+    Public Sub StdSearchCountsOverLimitAndNoHit()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")
                 Assert.Equal({"胃腸炎", "感染性胃腸炎"}, Names(f.ListViewDiseaseResult).OrderBy(Function(s) s.Length).ToArray())
@@ -65,7 +65,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job03_WithUserDiseaseListsNonStandardFirstInItsColour()
+    Public Sub WithUserDiseaseListsNonStandardFirstInItsColour()
         Run(Sub(f)
                 Search(f, f.RadioSearchWithUserDisease, "感冒")
                 Dim first As ListViewItem = f.ListViewDiseaseResult.Items(0)
@@ -85,7 +85,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job04_ICD10SearchIn2013And2003Views()
+    Public Sub ICD10SearchIn2013And2003Views()
         Run(Sub(f)
                 Search(f, f.RadioSearchICD10, "ｊ１０")
                 Assert.Equal({"インフルエンザ"}, Names(f.ListViewDiseaseResult))
@@ -103,7 +103,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job05_ModifierSearchShowsClassLabels()
+    Public Sub ModifierSearchShowsClassLabels()
         Run(Sub(f)
                 Search(f, f.RadioSearchModified, "急性")
                 Dim row As ListViewItem = f.ListViewDiseaseResult.Items(0)
@@ -115,7 +115,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job06_CutKeywordSearchDropsTheLastWord()
+    Public Sub CutKeywordSearchDropsTheLastWord()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "胃腸炎　骨折")
                 Modal(Sub() f.ButtonCutKeywordSearch.PerformClick())
@@ -125,7 +125,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job07_SelectingARowFillsDetailIndexSubstituteAndCompound()
+    Public Sub SelectingARowFillsDetailIndexSubstituteAndCompound()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "感冒")
                 SelectRow(f.ListViewDiseaseResult, "感冒")
@@ -152,7 +152,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job08_SubstituteRowShowsInSubstituteColours()
+    Public Sub SubstituteRowShowsInSubstituteColours()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "感冒")
                 SelectRow(f.ListViewDiseaseResult, "感冒")
@@ -165,7 +165,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job09_ColumnClickSortsResultCompoundAndSelectICD()
+    Public Sub ColumnClickSortsResultCompoundAndSelectICD()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "糖尿病")
                 Priv(f, "ListViewDiseaseResult_ColumnClick", f.ListViewDiseaseResult, New ColumnClickEventArgs(5))
@@ -190,7 +190,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job10_MaySelectICDOpensSelectICDAndShowsTheChoice()
+    Public Sub MaySelectICDOpensSelectICDAndShowsTheChoice()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "糖尿病性腎症")
                 SelectRow(f.ListViewDiseaseResult, "糖尿病性腎症")
@@ -207,7 +207,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job11_EntryListReturnsTheChosenDisease_FifthDigitPageShowsTheCategoryPage()
+    Public Sub EntryListReturnsTheChosenDisease_FifthDigitPageShowsTheCategoryPage()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "糖尿病性腎症")
                 SelectRow(f.ListViewDiseaseResult, "糖尿病性腎症")
@@ -239,7 +239,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job12_CsvOutWritesEachLayoutAndRefusesEmptyResults()
+    Public Sub CsvOutWritesEachLayoutAndRefusesEmptyResults()
         Run(Sub(f)
                 Dim csv As String = Path.GetTempFileName()
                 Search(f, f.RadioSearchStdDisease, "骨折")
@@ -259,7 +259,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job13_CopyItemsAndPaste()
+    Public Sub CopyItemsAndPaste()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "感冒")
                 SelectRow(f.ListViewDiseaseResult, "感冒")
@@ -287,7 +287,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job19_DetailBoxSelectsAllOnTheFirstClickOnly()
+    Public Sub DetailBoxSelectsAllOnTheFirstClickOnly()
         Run(Sub(f)
                 Search(f, f.RadioSearchStdDisease, "感冒")
                 SelectRow(f.ListViewDiseaseResult, "感冒")
@@ -304,7 +304,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Job20_CompoundRowShowsInCompoundColours_ResultClickShowsTheRowAgain_ReplacedColumnClickSorts()
+    Public Sub CompoundRowShowsInCompoundColours_ResultClickShowsTheRowAgain_ReplacedColumnClickSorts()
         Run(Sub(f)
                 g_strCompundInfoBackColor = "200,200,255"
                 Search(f, f.RadioSearchStdDisease, "胃腸炎")

@@ -29,7 +29,7 @@ Public Class LinkTests
     End Function
 
     <Fact>
-    Public Sub Job14_SetLinkWritesTheAppIntoTheIniAndTakesEffect_CancelFindsNothing()
+    Public Sub SetLinkWritesTheAppIntoTheIniAndTakesEffect_CancelFindsNothing()
         Dim ini As String = Path.Combine(Dir, "BYOMEI-KUN.ini")
         Dim original() As Byte = File.ReadAllBytes(ini)
         Dim others() As String = File.ReadAllLines(ini).Where(Function(l) Not l.StartsWith("診断群分類アプリケーション=")).ToArray()
@@ -71,7 +71,7 @@ Public Class LinkTests
     End Sub
 
     <Fact>
-    Public Sub Job15_ButtonFukuroStartsTheDpcAppWithTheCode()
+    Public Sub ButtonFukuroStartsTheDpcAppWithTheCode()
         Run(Sub(f)
                 g_ExeFile = Path.Combine(Dir, "fukuro-kun.exe")
                 g_fukuFlg = False
@@ -89,7 +89,7 @@ Public Class LinkTests
     End Sub
 
     <Fact>
-    Public Sub Job16_UpdateInfoStartsTheUpdateToolWithNameFolderAndTitle()
+    Public Sub UpdateInfoStartsTheUpdateToolWithNameFolderAndTitle()
         Run(Sub(f)
                 f.更新情報の確認ToolStripMenuItem.PerformClick()
                 Assert.NotNull(TakeProcess(Path.Combine(Dir, "UpdateTool.exe"), "ByomeiKunEx.exe", Dir, m_msgbox_title))
@@ -97,7 +97,7 @@ Public Class LinkTests
     End Sub
 
     <Fact>
-    Public Sub Job17_HelpAndSiteOpenTheHelpFileAndTheAddress()
+    Public Sub HelpAndSiteOpenTheHelpFileAndTheAddress()
         ' xdg-open, which the shell32 stand-in hands files and addresses to, records them here.
         Dim bin As String = Path.Combine(Path.GetTempPath(), "xdg-" & Guid.NewGuid().ToString("N"))
         Dim log As String = Path.Combine(bin, "opened")
@@ -132,7 +132,7 @@ Public Class LinkTests
     End Function
 
     <Fact>
-    Public Sub Job18_VersionOpensAboutAndExitCloses()
+    Public Sub VersionOpensAboutAndExitCloses()
         Run(Sub(f)
                 Dim shown As Form = Nothing
                 Modal(Sub() f.MenuItemAboutVersion.PerformClick(), Sub(about)
