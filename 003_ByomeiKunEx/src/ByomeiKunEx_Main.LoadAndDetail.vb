@@ -418,7 +418,7 @@ Partial Public Class ByomeiKunEx_Main
             ' that was already selected.
             If m_Flg = True Then
                 Dim stdkey As String = ""
-                Dim SubstituteName As String = ""
+                Dim kanriCode As String = ""
                 Dim selectIndex As Integer
                 Dim ISearchType As Integer
 
@@ -439,10 +439,10 @@ Partial Public Class ByomeiKunEx_Main
                         'ICD10コード(2013年度版か否かで取得する列を選択する
                         If m_ViewType = ViewType.ICD10_2013 Then
                             stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
-                            SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(6).Text
+                            kanriCode = ListViewDiseaseResult.Items(selectIndex).SubItems(6).Text
                         Else
                             stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(3).Text
-                            SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(5).Text
+                            kanriCode = ListViewDiseaseResult.Items(selectIndex).SubItems(5).Text
                         End If
 
 
@@ -461,7 +461,7 @@ Partial Public Class ByomeiKunEx_Main
                         If GetDiseaseIndexTerm(stdkey, ISearchType) = RETERR Then
                             Exit Sub
                         End If
-                        If GetSubstituteCandidate(SubstituteName) = RETERR Then
+                        If GetSubstituteCandidate(kanriCode) = RETERR Then
                             Exit Sub
                         End If
                         ' Mode 1 means the key comes from the disease result list, and the item
@@ -474,7 +474,7 @@ Partial Public Class ByomeiKunEx_Main
                     Else
                         '最終更新アイテム検索
                         stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(2).Text
-                        SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
+                        kanriCode = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
                         ' Mode 2 is the last modified search. Only the index terms are reloaded,
                         ' and their result is not checked.
                         ISearchType = 2
@@ -510,7 +510,7 @@ Partial Public Class ByomeiKunEx_Main
     Private Sub ListViewDiseaseResult_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewDiseaseResult.SelectedIndexChanged
         Try
             Dim stdkey As String
-            Dim SubstituteName As String
+            Dim kanriCode As String
             Dim selectIndex As Integer
             Dim ISearchType As Integer
 
@@ -534,10 +534,10 @@ Partial Public Class ByomeiKunEx_Main
                     'ICD10コード(2013年度版か否かで取得する列を選択する
                     If m_ViewType = ViewType.ICD10_2013 Then
                         stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
-                        SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(6).Text
+                        kanriCode = ListViewDiseaseResult.Items(selectIndex).SubItems(6).Text
                     Else
                         stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(3).Text
-                        SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(5).Text
+                        kanriCode = ListViewDiseaseResult.Items(selectIndex).SubItems(5).Text
                     End If
 
                     ISearchType = 1
@@ -552,7 +552,7 @@ Partial Public Class ByomeiKunEx_Main
                         Exit Sub
                     End If
                     'ICD10詳細情報の検索
-                    If GetSubstituteCandidate(SubstituteName) = RETERR Then
+                    If GetSubstituteCandidate(kanriCode) = RETERR Then
                         Exit Sub
                     End If
                     GetICD10Detail(1, CInt(ListViewDiseaseResult.Items(selectIndex).Name))
@@ -561,7 +561,7 @@ Partial Public Class ByomeiKunEx_Main
                 Else
                     '最終更新アイテム検索
                     stdkey = ListViewDiseaseResult.Items(selectIndex).SubItems(2).Text
-                    SubstituteName = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
+                    kanriCode = ListViewDiseaseResult.Items(selectIndex).SubItems(4).Text
                     ISearchType = 2
 
                     GetDiseaseIndexTerm(stdkey, ISearchType)
