@@ -105,7 +105,7 @@ namespace UpdateTool
 			//
 			//MSMain
 			//
-			this.MSMain.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.MSMain.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.MSMain.Items.AddRange(new System.Windows.Forms.ToolStripItem[] {
 				this.TSMIFileMain,
 				this.TSMIConfigMain
@@ -119,14 +119,14 @@ namespace UpdateTool
 			//TSMIFileMain
 			//
 			this.TSMIFileMain.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] { this.TSMIQuit });
-			this.TSMIFileMain.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.TSMIFileMain.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.TSMIFileMain.Name = "TSMIFileMain";
 			this.TSMIFileMain.Size = new System.Drawing.Size(92, 24);
 			this.TSMIFileMain.Text = "ファイル(&F)";
 			//
 			//TSMIQuit
 			//
-			this.TSMIQuit.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.TSMIQuit.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.TSMIQuit.Name = "TSMIQuit";
 			this.TSMIQuit.Size = new System.Drawing.Size(152, 24);
 			this.TSMIQuit.Text = "終了(&Q)";
@@ -134,7 +134,7 @@ namespace UpdateTool
 			//TSMIConfigMain
 			//
 			this.TSMIConfigMain.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] { this.TSMIConfig });
-			this.TSMIConfigMain.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.TSMIConfigMain.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.TSMIConfigMain.Name = "TSMIConfigMain";
 			this.TSMIConfigMain.Size = new System.Drawing.Size(68, 24);
 			this.TSMIConfigMain.Text = "設定(&C)";
@@ -142,14 +142,14 @@ namespace UpdateTool
 			//
 			//TSMIConfig
 			//
-			this.TSMIConfig.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.TSMIConfig.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.TSMIConfig.Name = "TSMIConfig";
 			this.TSMIConfig.Size = new System.Drawing.Size(152, 24);
 			this.TSMIConfig.Text = "環境設定(&B)";
 			//
 			//BTCheck
 			//
-			this.BTCheck.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.BTCheck.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.BTCheck.Location = new System.Drawing.Point(536, 44);
 			this.BTCheck.Name = "BTCheck";
 			this.BTCheck.Size = new System.Drawing.Size(154, 35);
@@ -159,7 +159,7 @@ namespace UpdateTool
 			//
 			//BTUpdate
 			//
-			this.BTUpdate.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.BTUpdate.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.BTUpdate.Location = new System.Drawing.Point(536, 103);
 			this.BTUpdate.Name = "BTUpdate";
 			this.BTUpdate.Size = new System.Drawing.Size(154, 35);
@@ -170,7 +170,7 @@ namespace UpdateTool
 			//GBCurrentApplication
 			//
 			this.GBCurrentApplication.Controls.Add(this.FileList);
-			this.GBCurrentApplication.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.GBCurrentApplication.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.GBCurrentApplication.Location = new System.Drawing.Point(17, 250);
 			this.GBCurrentApplication.Name = "GBCurrentApplication";
 			this.GBCurrentApplication.Size = new System.Drawing.Size(673, 198);
@@ -188,7 +188,7 @@ namespace UpdateTool
 			//
 			//BTQuit
 			//
-			this.BTQuit.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.BTQuit.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.BTQuit.Location = new System.Drawing.Point(536, 162);
 			this.BTQuit.Name = "BTQuit";
 			this.BTQuit.Size = new System.Drawing.Size(154, 35);
@@ -198,7 +198,7 @@ namespace UpdateTool
 			//
 			//SSStatus
 			//
-			this.SSStatus.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.SSStatus.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.SSStatus.Items.AddRange(new System.Windows.Forms.ToolStripItem[] {
 				this.TSPBStatus,
 				this.TSSLProcessInfo
@@ -212,14 +212,14 @@ namespace UpdateTool
 			//
 			//TSPBStatus
 			//
-			this.TSPBStatus.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.TSPBStatus.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.TSPBStatus.Name = "TSPBStatus";
 			this.TSPBStatus.Size = new System.Drawing.Size(400, 19);
 			//
 			//TSSLProcessInfo
 			//
 			this.TSSLProcessInfo.BorderStyle = System.Windows.Forms.Border3DStyle.Raised;
-			this.TSSLProcessInfo.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.TSSLProcessInfo.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.TSSLProcessInfo.Name = "TSSLProcessInfo";
 			this.TSSLProcessInfo.RightToLeft = System.Windows.Forms.RightToLeft.No;
 			this.TSSLProcessInfo.Size = new System.Drawing.Size(80, 20);
@@ -228,7 +228,7 @@ namespace UpdateTool
 			//GBInformation
 			//
 			this.GBInformation.Controls.Add(this.TBInformation);
-			this.GBInformation.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.GBInformation.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.GBInformation.Location = new System.Drawing.Point(18, 31);
 			this.GBInformation.Name = "GBInformation";
 			this.GBInformation.Size = new System.Drawing.Size(512, 213);
@@ -259,7 +259,7 @@ namespace UpdateTool
 			this.Controls.Add(this.BTUpdate);
 			this.Controls.Add(this.BTCheck);
 			this.Controls.Add(this.MSMain);
-			this.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+			this.Font = new System.Drawing.Font("メイリオ", 9.75f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
 			this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog;
 			this.MainMenuStrip = this.MSMain;
 			this.Margin = new System.Windows.Forms.Padding(4, 5, 4, 5);
