@@ -66,10 +66,7 @@ namespace UpdateTool
 					components.Dispose();
 				}
 			}
-			catch (Exception ex) {
-				ProjectData.SetProjectError(ex);
-				Exception exc = ex;
-				ProjectData.ClearProjectError();
+			catch (Exception) {
 			}
 			finally {
 				base.Dispose(disposing);
@@ -559,12 +556,9 @@ namespace UpdateTool
 				SetButtonMode(CommonModule.BUTTONMODECHECKUPDATER);
 				CheckINIInformation();
 			}
-			catch (Exception e) {
-				ProjectData.SetProjectError(e);
-				Exception ex = e;
+			catch (Exception ex) {
 				CommonModule.ErrorOccurred(ex);
 				SetButtonMode(CommonModule.BUTTONMODECHECKUPDATER);
-				ProjectData.ClearProjectError();
 			}
 			result = true;
 
@@ -660,12 +654,9 @@ namespace UpdateTool
 				SetButtonMode(CommonModule.BUTTONMODECHECKUPDATER);
 				result = true;
 			}
-			catch (Exception e) {
-				ProjectData.SetProjectError(e);
-				Exception ex = e;
+			catch (Exception ex) {
 				CommonModule.ErrorOccurred(ex);
 				SetButtonMode(CommonModule.BUTTONMODECHECKUPDATER);
-				ProjectData.ClearProjectError();
 			}
 
 			return result;
@@ -718,12 +709,9 @@ namespace UpdateTool
 					result = false;
 				}
 			}
-			catch (Exception e) {
-				ProjectData.SetProjectError(e);
-				Exception ex = e;
+			catch (Exception ex) {
 				CommonModule.ErrorOccurred(ex);
 				SetButtonMode(CommonModule.BUTTONMODECHECKUPDATER);
-				ProjectData.ClearProjectError();
 			}
 
 			return result;
