@@ -537,9 +537,9 @@ namespace UpdateTool
 			}
 
 			try {
-				CommonModule.GApplicationFileName = CommonModule.cmdvalue[0].ToString();
-				CommonModule.GApplicationPath = CommonModule.cmdvalue[1].ToString();
-				CommonModule.GApplicationName = CommonModule.cmdvalue[2].ToString();
+				CommonModule.GApplicationFileName = CommonModule.cmdvalue[0];
+				CommonModule.GApplicationPath = CommonModule.cmdvalue[1];
+				CommonModule.GApplicationName = CommonModule.cmdvalue[2];
 				CommonModule.SetDefaultValue();
 
 				CommonModule.WindowTitle = CommonModule.WindowTitle + " － " + CommonModule.GApplicationName;
@@ -566,7 +566,7 @@ namespace UpdateTool
 		}
 		private void SetDefaultPlace()
 		{
-			CommonModule.updatemode = Conversions.ToString(CommonModule.INISettingHash[CommonModule.GDEFAULTCHECKPLACE]);
+			CommonModule.updatemode = CommonModule.INISettingHash[CommonModule.GDEFAULTCHECKPLACE];
 		}
 		private void BTCheck_Click(System.Object sender, System.EventArgs e)
 		{
@@ -796,8 +796,8 @@ namespace UpdateTool
 		{
 			string uri;
 			string destpath;
-			uri = CommonModule.INISettingHash[CommonModule.GINTRAINTERNETURL].ToString() + CommonModule.SMBUSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE].ToString();
-			destpath = My.MyProject.Application.Info.DirectoryPath + CommonModule.SMBFSEP + CommonModule.WorkDirectoryRoot + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE].ToString();
+			uri = CommonModule.INISettingHash[CommonModule.GINTRAINTERNETURL] + CommonModule.SMBUSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE];
+			destpath = My.MyProject.Application.Info.DirectoryPath + CommonModule.SMBFSEP + CommonModule.WorkDirectoryRoot + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE];
 			return CommonModule.DownloadFile(uri, destpath);
 		}
 		//***********************************
@@ -812,8 +812,8 @@ namespace UpdateTool
 		{
 			string orgpath;
 			string destpath;
-			orgpath = CommonModule.INISettingHash[CommonModule.GSHAREDFOLDERPATH].ToString() + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE].ToString();
-			destpath = My.MyProject.Application.Info.DirectoryPath + CommonModule.SMBFSEP + CommonModule.WorkDirectoryRoot + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE].ToString();
+			orgpath = CommonModule.INISettingHash[CommonModule.GSHAREDFOLDERPATH] + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE];
+			destpath = My.MyProject.Application.Info.DirectoryPath + CommonModule.SMBFSEP + CommonModule.WorkDirectoryRoot + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE];
 			return CommonModule.DownLoadFileShared(orgpath, destpath);
 		}
 
@@ -925,7 +925,7 @@ namespace UpdateTool
 			XmlReaderSettings settings = new XmlReaderSettings();
 			settings.DtdProcessing = DtdProcessing.Parse;
 			settings.XmlResolver = null;
-			using (System.IO.FileStream stream = new System.IO.FileStream(My.MyProject.Application.Info.DirectoryPath + CommonModule.SMBFSEP + CommonModule.WorkDirectoryRoot + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE].ToString(), System.IO.FileMode.Open, System.IO.FileAccess.Read))
+			using (System.IO.FileStream stream = new System.IO.FileStream(My.MyProject.Application.Info.DirectoryPath + CommonModule.SMBFSEP + CommonModule.WorkDirectoryRoot + CommonModule.SMBFSEP + CommonModule.INISettingHash[CommonModule.GUPDATEINFOFILE], System.IO.FileMode.Open, System.IO.FileAccess.Read))
 			using (XmlReader reader = XmlReader.Create(stream, settings)) {
 				CommonModule.document = new XPathDocument(reader, XmlSpace.None);
 			}
