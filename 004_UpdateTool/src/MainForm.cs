@@ -776,9 +776,9 @@ namespace UpdateTool
 		//***********************************
 		private bool GetUpdateXMLFile()
 		{
-			if (Operators.CompareString(CommonModule.updatemode, CommonModule.UPDATEMODEFROMNET, false) == 0) {
+			if (CommonModule.updatemode == CommonModule.UPDATEMODEFROMNET) {
 				return GetUpdateXMLFileFromIntraInternet();
-			} else if (Operators.CompareString(CommonModule.updatemode, CommonModule.UPDATEMODEFROMSHARED, false) == 0) {
+			} else if (CommonModule.updatemode == CommonModule.UPDATEMODEFROMSHARED) {
 				return GetUpdateXMLFileFromSharedFolder();
 			}
 			return false;
