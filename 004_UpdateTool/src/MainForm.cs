@@ -528,12 +528,11 @@ namespace UpdateTool
 		//***********************************
 		private bool init()
 		{
-			bool result = false;
 			if (CommonModule.cmdvalue.Count < 3) {
 				Interaction.MsgBox(CommonModule.MSGID0001, MsgBoxStyle.Information | MsgBoxStyle.SystemModal, CommonModule.WindowTitle);
 				Interaction.MsgBox(CommonModule.MSGID0004, MsgBoxStyle.Information | MsgBoxStyle.SystemModal, CommonModule.WindowTitle);
 				Application.Exit();
-				return result;
+				return false;
 			}
 
 			try {
@@ -560,9 +559,8 @@ namespace UpdateTool
 				CommonModule.ErrorOccurred(ex);
 				SetButtonMode(CommonModule.BUTTONMODECHECKUPDATER);
 			}
-			result = true;
 
-			return result;
+			return true;
 		}
 		private void SetDefaultPlace()
 		{
@@ -732,7 +730,6 @@ namespace UpdateTool
 			NodeInfo node;
 			int i;
 			bool update = false;
-			update = false;
 			for (i = 0; i <= CommonModule.FileArrayList.Count - 1; i++) {
 				node = (NodeInfo)CommonModule.FileArrayList[i];
 				dispfile = node.GetFileName();
